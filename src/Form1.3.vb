@@ -27,7 +27,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub Form1_Load(sender As System.Object, e As System.EventArgs)
+    Private Sub Form1_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
 
         Try
 
@@ -162,6 +162,9 @@ Partial Public Class Form1
 
 
             m_cBatch = New clsBatch(Me)
+            m_cExcel = New Base.clsExcel
+            m_cDGV_to_XLS = New clsDGV_to_XLS
+            m_cMainFormSettings = New Base.clsMainFormSettings(Me)
             ' One style object is shared by both file grids, so changing it affects both.
             Dim dgtCellStyle As DataGridViewCellStyle = New DataGridViewCellStyle
             dgtCellStyle.SelectionBackColor = Color.SkyBlue

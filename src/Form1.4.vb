@@ -217,7 +217,7 @@ Partial Public Class Form1
             ' Now, jus add the row to the DataTable:
             If bFirstRow Then ' First row is used to define columns:
                 bFirstRow = False
-                For Each data In colList
+                For Each data As String In colList
                     dtTable.Columns.Add(data)
                 Next
             Else
@@ -226,7 +226,7 @@ Partial Public Class Form1
                 ' give columns "1", "2", "3".
                 If dtTable.Columns.Count = 0 Then
                     'Multiple lines have been copied
-                    For Each data In colList
+                    For Each data As String In colList
                         dtTable.Columns.Add((dtTable.Columns.Count + 1).ToString)
                     Next
                 End If

@@ -575,7 +575,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Form1_FormClosing(ByVal sender As Object, _
-ByVal e As System.Windows.Forms.FormClosingEventArgs)
+ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         m_cMainFormSettings.SaveFormSettings(Me)
 

@@ -369,7 +369,7 @@ Partial Public Class Form1
             If cboBarCodes_Type.SelectedValue IsNot Nothing AndAlso txtBarCodes_Text_to_encode.Text <> "" Then
                 ' SelectedValue is converted to the writer's Format, so the combo box values must
                 ' be barcode format values.
-                Dim writer As IBarcodeWriter = New BarcodeWriter() With {.Format = cboBarCodes_Type.SelectedValue}
+                Dim writer As BarcodeWriter = New BarcodeWriter() With {.Format = cboBarCodes_Type.SelectedValue}
                 Dim matrix As Bitmap = writer.Write(txtBarCodes_Text_to_encode.Text)
                 Dim result As New Bitmap(matrix)
                 lblBarCodes_Error.Text = ""

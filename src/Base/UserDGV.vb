@@ -1,0 +1,66 @@
+Namespace Base
+
+    ''' <summary>
+    ''' A grid in a group box with a button that empties it. The grid's events are raised again
+    ''' under the control's own names, and files dropped on the grid become one row each.
+    ''' </summary>
+    Public Class UserDGV
+        Inherits UserControl
+
+        Public WithEvents GroupBox1 As New GroupBox
+        Public WithEvents DataGridView1 As New DataGridView
+        Public WithEvents btnClearList As New Button
+
+        Public Event DataGridView_CellContentClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
+        Public Event DataGridView_CellDoubleClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
+        Public Event DataGridView_SortCompare(ByVal sender As Object, ByVal e As DataGridViewSortCompareEventArgs)
+
+        Public Sub New()
+            btnClearList.Text = "Clear List"
+            btnClearList.Dock = DockStyle.Bottom
+            DataGridView1.Dock = DockStyle.Fill
+            GroupBox1.Dock = DockStyle.Fill
+            GroupBox1.Controls.Add(DataGridView1)
+            GroupBox1.Controls.Add(btnClearList)
+            Controls.Add(GroupBox1)
+        End Sub
+
+        Private Sub btnClearList_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnClearList.Click
+            If DataGridView1.DataSource IsNot Nothing Then
+                DataGridView1.DataSource = Nothing
+            Else
+                DataGridView1.Rows.Clear()
+            End If
+        End Sub
+
+        Private Sub DataGridView1_DragEnter(ByVal sender As Object, ByVal e As DragEventArgs) Handles DataGridView1.DragEnter
+            If e.Data.GetDataPresent(DataFormats.FileDrop) Then e.Effect = DragDropEffects.Copy
+        End Sub
+
+        Private Sub DataGridView1_DragDrop(ByVal sender As Object, ByVal e As DragEventArgs) Handles DataGridView1.DragDrop
+            AddDroppedFiles(CType(e.Data.GetData(DataFormats.FileDrop), String()))
+        End Sub
+
+        ''' <summary>Adds one row per dropped file name.</summary>
+        Public Sub AddDroppedFiles(ByVal sFiles() As String)
+            If sFiles Is Nothing OrElse Not DataGridView1.AllowDrop Then Exit Sub
+            For Each sFile As String In sFiles
+                DataGridView1.Rows.Add(sFile)
+            Next
+        End Sub
+
+        Private Sub DataGridView1_CellContentClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles DataGridView1.CellContentClick
+            RaiseEvent DataGridView_CellContentClick(sender, e)
+        End Sub
+
+        Private Sub DataGridView1_CellDoubleClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles DataGridView1.CellDoubleClick
+            RaiseEvent DataGridView_CellDoubleClick(sender, e)
+        End Sub
+
+        Private Sub DataGridView1_SortCompare(ByVal sender As Object, ByVal e As DataGridViewSortCompareEventArgs) Handles DataGridView1.SortCompare
+            RaiseEvent DataGridView_SortCompare(sender, e)
+        End Sub
+
+    End Class
+
+End Namespace
