@@ -1,0 +1,63 @@
+Imports System.Reflection
+
+''' <summary>
+''' Closes the modal dialogs a test reaches (MsgBox, the trial dialog, pickers) and keeps what
+''' they said. Answer decides how a MsgBox is closed; OnDialog, when set, handles other forms.
+''' </summary>
+Public Class DialogCloser
+    Implements IDisposable
+
+    Public ReadOnly Texts As New List(Of String)
+    Public Answer As DialogResult = DialogResult.OK
+    Public OnDialog As Func(Of Form, Boolean)
+    Private ReadOnly m_oMain As Form
+    Private WithEvents m_oTimer As New Timer With {.Interval = 50}
+
+    Public Sub New(Optional ByVal oMain As Form = Nothing)
+        m_oMain = oMain
+        m_oTimer.Start()
+    End Sub
+
+    Private Sub m_oTimer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles m_oTimer.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If f Is m_oMain OrElse Not f.Visible OrElse TypeOf f Is Batch_Plot_DWG.Form1 Then Continue For
+            Dim fld As FieldInfo = f.GetType.GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
+            If fld IsNot Nothing Then
+                Texts.Add(CStr(fld.GetValue(f)))
+                f.DialogResult = Answer
+            Else
+                Texts.Add(f.Text)
+                If OnDialog Is Nothing OrElse Not OnDialog(f) Then f.Close()
+            End If
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        m_oTimer.Stop()
+    End Sub
+
+End Class
+
+Public Module TestUtil
+
+    ''' <summary>A new folder for one test's files.</summary>
+    Public Function NewFolder() As String
+        Dim sPath As String = Path.Combine(Path.GetTempPath(), "bpdwg_" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(sPath)
+        Return sPath
+    End Function
+
+    ''' <summary>Invokes a private member of an object, as the form's own events do.</summary>
+    Public Function CallPrivate(ByVal o As Object, ByVal sName As String, ParamArray args() As Object) As Object
+        Return o.GetType.GetMethod(sName, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(o, args)
+    End Function
+
+    ''' <summary>Shows a Form1 with every start-up dialog closed by the closer.</summary>
+    Public Function ShowForm1(ByVal oCloser As DialogCloser) As Batch_Plot_DWG.Form1
+        Dim frm As New Batch_Plot_DWG.Form1
+        frm.Show()
+        Application.DoEvents()
+        Return frm
+    End Function
+
+End Module
