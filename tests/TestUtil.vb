@@ -1,4 +1,5 @@
 Imports System.Reflection
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
 ''' Closes the modal dialogs a test reaches (MsgBox, the trial dialog, pickers) and keeps what
@@ -52,8 +53,12 @@ Public Module TestUtil
         Return o.GetType.GetMethod(sName, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(o, args)
     End Function
 
-    ''' <summary>Shows a Form1 with every start-up dialog closed by the closer.</summary>
-    Public Function ShowForm1(ByVal oCloser As DialogCloser) As Batch_Plot_DWG.Form1
+    ''' <summary>
+    ''' Shows a Form1 with every start-up dialog closed by the closer; the settings an earlier test's
+    ''' form kept are dropped unless bKeepSettings.
+    ''' </summary>
+    Public Function ShowForm1(ByVal oCloser As DialogCloser, Optional ByVal bKeepSettings As Boolean = False) As Batch_Plot_DWG.Form1
+        If Not bKeepSettings Then File.Delete(Path.Combine(Base.clsUtil.GetUserDataDirectoryPath(), "Form1.settings.xml"))
         Dim frm As New Batch_Plot_DWG.Form1
         frm.Show()
         Application.DoEvents()
