@@ -491,8 +491,8 @@ Partial Public Class Form1
                     ' slot.
                     ReDim Preserve sAllFileNames(sAllFileNames.Length)
                     ' A root folder such as "C:\" already ends with a separator, so none is added.
-                    If Mid(fTemp.DirectoryName, Len(fTemp.DirectoryName), 1) <> "\" Then
-                        sAllFileNames(sAllFileNames.Length - 1) = fTemp.DirectoryName & "\" & fTemp.Name
+                    If Mid(fTemp.DirectoryName, Len(fTemp.DirectoryName), 1) <> Path.DirectorySeparatorChar Then
+                        sAllFileNames(sAllFileNames.Length - 1) = fTemp.DirectoryName & Path.DirectorySeparatorChar & fTemp.Name
                     Else
                         sAllFileNames(sAllFileNames.Length - 1) = fTemp.DirectoryName & fTemp.Name
                     End If

@@ -925,6 +925,7 @@ Partial Class Form1
         '
         Me.btnStartBatch.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.btnStartBatch.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnStartBatch.Enabled = False
         Me.btnStartBatch.Location = New System.Drawing.Point(756, 550)
         Me.btnStartBatch.Name = "btnStartBatch"
         Me.btnStartBatch.Size = New System.Drawing.Size(108, 23)
