@@ -168,6 +168,8 @@ Partial Public Class Form1
             ' One style object is shared by both file grids, so changing it affects both.
             Dim dgtCellStyle As DataGridViewCellStyle = New DataGridViewCellStyle
             dgtCellStyle.SelectionBackColor = Color.SkyBlue
+            ' .NET fills a default cell style's missing font from the grid; Mono paints link cells without one.
+            dgtCellStyle.Font = Me.Font
 
 
             '=============================================
@@ -202,6 +204,8 @@ Partial Public Class Form1
             Me.UserDGV1_SearchFolders.DataGridView1.AutoGenerateColumns = False
 
             Me.UserDGV1_SearchFolders.DataGridView1.AllowUserToAddRows = False
+            ' No rows are typed into Batch Results (under Mono the new-row line also hides the last result).
+            Me.UserDGV1_BatchResults.DataGridView1.AllowUserToAddRows = False
 
             Me.UserDGV1_SearchFolders.DataGridView1.DefaultCellStyle = dgtCellStyle
             Me.UserDGV1_SearchFolders.DataGridView1.SelectionMode = DataGridViewSelectionMode.FullRowSelect

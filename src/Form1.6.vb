@@ -236,7 +236,7 @@ Partial Public Class Form1
             Case "Replace Blocks"
                 Me.txtReplaceBlocks_TargetDrawing.Text = m_cBatch.GetActiveDocFullName
             Case "Import Page Setup"
-                btnImport_Page_Setup__List_Page_Setups_Click(Nothing, Nothing)
+                If sender IsNot tabFilesSelection_BatchResults Then btnImport_Page_Setup__List_Page_Setups_Click(Nothing, Nothing)
             Case "BarCodes"
                 ' The list is built only once; later visits keep the existing items.
                 If (Me.cboBarCodes_Type.Items.Count = 0) Then

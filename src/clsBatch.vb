@@ -116,19 +116,21 @@ Partial Public Class clsBatch
 
     Public Property AcadFileDiaVar() As Integer
         Get
+            If m_oAcad Is Nothing Then Return 0
             Return CInt(m_oAcad.ActiveDocument.GetVariable("FILEDIA"))
         End Get
         Set(ByVal value As Integer)
-            m_oAcad.ActiveDocument.SetVariable("FILEDIA", CShort(value))
+            If m_oAcad IsNot Nothing AndAlso m_oAcad.ActiveDocument IsNot Nothing Then m_oAcad.ActiveDocument.SetVariable("FILEDIA", CShort(value))
         End Set
     End Property
 
     Public Property BackgroundPlotVar() As Integer
         Get
+            If m_oAcad Is Nothing Then Return 0
             Return CInt(m_oAcad.ActiveDocument.GetVariable("BACKGROUNDPLOT"))
         End Get
         Set(ByVal value As Integer)
-            m_oAcad.ActiveDocument.SetVariable("BACKGROUNDPLOT", CShort(value))
+            If m_oAcad IsNot Nothing AndAlso m_oAcad.ActiveDocument IsNot Nothing Then m_oAcad.ActiveDocument.SetVariable("BACKGROUNDPLOT", CShort(value))
         End Set
     End Property
 

@@ -38,16 +38,16 @@ Public Class frmDwgFileSelection
             Tag = ListBox1.Text
         End If
         bFileAlreadyOpenInAutoCAD = True
-        ' Picking an item selects it at once. The form hides instead of closing, so the caller can
-        ' still read Tag and the flag after ShowDialog returns.
-        Hide()
+        ' Picking an item selects it at once. DialogResult ends ShowDialog and only hides the form,
+        ' so the caller can still read Tag and the flag (Hide() leaves the owner disabled on Mono).
+        DialogResult = DialogResult.OK
 
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         ' A Tag of Nothing tells the caller that nothing was chosen.
         Tag = Nothing
-        Hide()
+        DialogResult = DialogResult.Cancel
     End Sub
 
     Private Sub btnBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowse.Click
@@ -61,7 +61,7 @@ Public Class frmDwgFileSelection
             End If
             ' A browsed file is marked as not already open in AutoCAD.
             bFileAlreadyOpenInAutoCAD = False
-            Hide()
+            DialogResult = DialogResult.OK
         End If
     End Sub
 

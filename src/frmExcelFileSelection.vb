@@ -11,15 +11,10 @@ Public Class frmExcelFileSelection
     End Sub
 
     Private Sub ListBox1_SelectedValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListBox1.SelectedValueChanged
-        ' Picking an item chooses it at once; the form hides so the caller can read Tag.
+        ' Picking an item chooses it at once. Cancel (the designer's DialogResult) leaves Tag Nothing.
+        ' The dialog ends through DialogResult: under Mono a hidden modal form leaves its owner disabled.
         Tag = ListBox1.Text
-        Hide()
-    End Sub
-
-    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
-        ' A Tag of Nothing tells the caller that nothing was chosen.
-        Tag = Nothing
-        Hide()
+        DialogResult = Windows.Forms.DialogResult.OK
     End Sub
 
 End Class

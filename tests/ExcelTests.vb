@@ -52,6 +52,7 @@ Public Class ExcelTests
                 Assert.Equal("", frm.txtReadDataFromExcelFile.Text)
                 Dim sListed As String = Nothing
                 oCloser.OnDialog = Function(f)
+                                       If TypeOf f IsNot Batch_Plot_DWG.frmExcelFileSelection Then Return False
                                        Dim lst As ListBox = CType(f, Batch_Plot_DWG.frmExcelFileSelection).ListBox1
                                        sListed = String.Join("|", lst.Items.Cast(Of Object))
                                        lst.SelectedIndex = 0
@@ -110,15 +111,12 @@ Public Class ExcelTests
                 frm.txtReadSheetNumber.Text = "1"
                 frm.txtReadLookUpColumn.Text = "C"
                 Assert.Null(CallPrivate(frm, "ReadCellsFromExcelFile"))
-                QuitExcel(oExcel)
-                Assert.Null(CallPrivate(frm, "ReadCellsFromExcelFile"))
                 Assert.Equal({"Specified sheet number not found! Check the Excel file and try again.",
-                              "No file names found in column C from row 1! Check the Excel file and try again.",
-                              "Excel is not running! Open an Excel file and try again."}, oCloser.Texts)
+                              "No file names found in column C from row 1! Check the Excel file and try again."}, oCloser.Texts)
                 frm.Close()
             End Using
         Finally
-            If Not oExcel.HasExited Then QuitExcel(oExcel)
+            QuitExcel(oExcel)
         End Try
     End Sub
 

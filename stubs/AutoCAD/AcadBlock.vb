@@ -40,7 +40,7 @@ Partial Public Class AcadBlock
     Implements IEnumerable
 
     Friend ReadOnly Document As AcadDocument
-    Private ReadOnly m_sName As String
+    Private m_sName As String
 
     Friend Sub New(ByVal oDoc As AcadDocument, ByVal sName As String)
         Document = oDoc
@@ -54,10 +54,13 @@ Partial Public Class AcadBlock
         End Get
     End Property
 
-    Public ReadOnly Property Name() As String
+    Public Property Name() As String
         Get
             Return m_sName
         End Get
+        Set(ByVal value As String)
+            Rename(value)
+        End Set
     End Property
 
     Public ReadOnly Property IsLayout() As Boolean

@@ -5,8 +5,9 @@
 
 Partial Public Class AcadDocument
 
-    ''' <summary>Removes, in one pass, the block definitions no block reference uses and the layers
-    ''' no object is on or names in its extended data, as the drawing is now: what only a removed block used goes next time.
+    ''' <summary>Removes, in one pass, the block definitions no block reference uses and no object
+    ''' points to (a dimension style's arrow block), and the layers no object is on or names in its
+    ''' extended data, as the drawing is now: what only a removed block used goes next time.
     ''' Layout and anonymous blocks (*...), external references, layer 0, Defpoints and the
     ''' current layer stay.</summary>
     Public Sub PurgeAll()
@@ -15,15 +16,18 @@ Partial Public Class AcadDocument
         Dim oAll As List(Of DxfObject) = Drawing.Section("ENTITIES").Objects.Concat(oBlocks).ToList
         Dim oUsedBlocks As New HashSet(Of String)(oAll.Where(Function(o) o.Type = "INSERT").Select(Function(o) o.GetValue(2)), StringComparer.OrdinalIgnoreCase)
         Dim oUsedLayers As New HashSet(Of String)(oAll.SelectMany(Function(o) o.Pairs).Where(Function(p) p.Code = 8 OrElse p.Code = 1003).Select(Function(p) p.Value), StringComparer.OrdinalIgnoreCase) From {"0", "Defpoints"}
+        Dim oPointed As New HashSet(Of String)(Drawing.Sections.SelectMany(Function(x) x.Objects).SelectMany(Function(o) o.Pairs).Where(Function(p) p.Code >= 340 AndAlso p.Code <= 349).Select(Function(p) p.Value), StringComparer.OrdinalIgnoreCase)
         Dim oCurrent As List(Of DxfPair) = Drawing.HeaderVariable("$CLAYER")
         If oCurrent IsNot Nothing Then oUsedLayers.Add(oCurrent(0).Value)
 
         For Each oHead As DxfObject In Drawing.BlockHeads
             Dim sName As String = oHead.GetValue(2)
+            Dim oRecord As DxfObject = Drawing.TableEntries("BLOCK_RECORD").Find(Function(o) String.Equals(o.GetValue(2), sName, StringComparison.OrdinalIgnoreCase))
             If sName.StartsWith("*") OrElse (CInt(Val(oHead.GetValue(70))) And (4 Or 16)) <> 0 OrElse oUsedBlocks.Contains(sName) Then Continue For
+            If oRecord IsNot Nothing AndAlso oPointed.Contains(oRecord.Handle) Then Continue For
             Dim iStart As Integer = oBlocks.IndexOf(oHead)
             oBlocks.RemoveRange(iStart, oBlocks.FindIndex(iStart, Function(o) o.Type = "ENDBLK") - iStart + 1)
-            oTables.RemoveAll(Function(o) o.Type = "BLOCK_RECORD" AndAlso String.Equals(o.GetValue(2), sName, StringComparison.OrdinalIgnoreCase))
+            oTables.Remove(oRecord)
         Next
         For Each oLayer As DxfObject In Drawing.TableEntries("LAYER")
             If (CInt(Val(oLayer.GetValue(70))) And 16) = 0 AndAlso Not oUsedLayers.Contains(oLayer.GetValue(2)) Then oTables.Remove(oLayer)

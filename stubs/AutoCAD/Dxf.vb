@@ -258,8 +258,9 @@ Friend Class DxfDrawing
         oList.InsertRange(iEnd, oChain)
     End Sub
 
-    ''' <summary>The object with that handle in any section; Nothing when none has it.</summary>
+    ''' <summary>The object with that handle in any section; Nothing when none has it (or for "").</summary>
     Public Function FindByHandle(ByVal sHandle As String) As DxfObject
+        If sHandle = "" Then Return Nothing
         For Each oSection As DxfSection In Sections
             Dim o As DxfObject = oSection.Objects.Find(Function(x) String.Equals(x.Handle, sHandle, StringComparison.OrdinalIgnoreCase))
             If o IsNot Nothing Then Return o

@@ -14,8 +14,16 @@ Public Class Application
     Private Shared ReadOnly s_colWorkbooks As New List(Of Workbook)
 
     Public Sub New()
-        Dim oProcess As Process = Process.GetProcessesByName("EXCEL").OrderBy(Function(p) p.StartTime).LastOrDefault()
-        Dim iPid As Integer = If(oProcess Is Nothing, 0, oProcess.Id)
+        ' The newest EXCEL process that is still running (a process that ended has no command line).
+        Dim sArgs() As String = {}
+        Dim iPid As Integer = 0
+        For Each oProcess As Process In Process.GetProcessesByName("EXCEL").OrderBy(Function(p) p.StartTime)
+            Dim sCommandLine As String = File.ReadAllText("/proc/" & oProcess.Id & "/cmdline")
+            If sCommandLine <> "" Then
+                iPid = oProcess.Id
+                sArgs = sCommandLine.TrimEnd(ChrW(0)).Split(ChrW(0))
+            End If
+        Next
 
         ' Mono's GetObject creates like CreateObject; like Excel's, it finds only a running Excel.
         If iPid = 0 AndAlso New StackTrace().GetFrames().Any(Function(f) f.GetMethod.Name = "GetObject" AndAlso
@@ -26,12 +34,9 @@ Public Class Application
         If iPid <> s_iPid Then
             s_iPid = iPid
             s_colWorkbooks.Clear()
-            If iPid <> 0 Then
-                Dim sArgs() As String = File.ReadAllText("/proc/" & iPid & "/cmdline").TrimEnd(ChrW(0)).Split(ChrW(0))
-                For Each sPath As String In sArgs.SkipWhile(Function(s) s <> "--").Skip(1)
-                    s_colWorkbooks.Add(New Workbook(Path.GetFileName(sPath), sPath))
-                Next
-            End If
+            For Each sPath As String In sArgs.SkipWhile(Function(s) s <> "--").Skip(1)
+                s_colWorkbooks.Add(New Workbook(Path.GetFileName(sPath), sPath))
+            Next
         End If
     End Sub
 
