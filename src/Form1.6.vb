@@ -236,6 +236,7 @@ Partial Public Class Form1
             Case "Replace Blocks"
                 Me.txtReplaceBlocks_TargetDrawing.Text = m_cBatch.GetActiveDocFullName
             Case "Import Page Setup"
+                ' Not when Start Batch turns to Batch Results: that would drop the selection it imports.
                 If sender IsNot tabFilesSelection_BatchResults Then btnImport_Page_Setup__List_Page_Setups_Click(Nothing, Nothing)
             Case "BarCodes"
                 ' The list is built only once; later visits keep the existing items.
@@ -580,7 +581,6 @@ ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         m_cMainFormSettings.SaveFormSettings(Me)
 
         GC.Collect() 'clear up some memory
-        GC.WaitForPendingFinalizers()
         Base.clsLogToFile.WriteToErrorLog(Base.clsLogToFile.Title.Closing, "", "")
 
     End Sub

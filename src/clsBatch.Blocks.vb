@@ -148,6 +148,12 @@ Partial Public Class clsBatch
                                          End If
                                      Next
                                  End If
+                                 If m_frm.chkReplaceBlocks_PreserveDynamicPropValues.Checked AndAlso oRef.IsDynamicBlock AndAlso oNew.IsDynamicBlock Then
+                                     For Each oOld As Object In oRef.GetDynamicBlockProperties
+                                         Dim oProperty As Object = DynamicProperty(oNew, oOld.PropertyName)
+                                         If oProperty IsNot Nothing AndAlso Not oProperty.ReadOnly Then oProperty.Value = oOld.Value
+                                     Next
+                                 End If
                                  AddBatchResult(oDoc.FullName, oLayout.Name, oNew.Name, oRef.Handle, oNew.Handle)
                                  If m_frm.chkReplaceBlocks_DeleteMatchedReferences.Checked Then oRef.Delete()
                              Next
@@ -204,13 +210,16 @@ Partial Public Class clsBatch
     ''' <summary>
     ''' Inserts every block definition (no layouts, no xrefs, no anonymous ones when asked) into the
     ''' active space, in a vertical column from the origin down, the chosen offset between them,
-    ''' with its name as a text to its right when asked. Each block is inserted once, as defined:
-    ''' the dynamic-block options are not acted on.
+    ''' with its name as a text to its right when asked. When asked, a dynamic block is inserted
+    ''' once in each state of its first settable property with a list of values, in a row at the
+    ''' states offset, each with the state's name as a text under it when asked.
     ''' </summary>
     Public Sub StartBatch_Insert_All_Blocks()
         Dim dOffset As Double = CDbl(m_frm.txtInsertAllBlocks_OffsetBetweenBlocks.Text)
         Dim dNameOffset As Double = CDbl(m_frm.txtInsertAllBlocks_OffsetBetweenBlocksAndBlocksNames.Text)
         Dim dNameHeight As Double = CDbl(m_frm.txtInsertAllBlocks_Height_BlockName.Text)
+        Dim dStatesOffset As Double = CDbl(m_frm.txtInsertAllBlocks_OffsetBetweenDynamicBlocksStates.Text)
+        Dim dStateHeight As Double = CDbl(m_frm.txtInsertAllBlocks_Height_BlockState.Text)
         NewBatchResults("Path and File Name", "Block Name", "Insertion Point", "Handle")
         ProcessFiles(Function(oDoc, drFile)
                          Dim oSpace As Object = ActiveSpaceBlock(oDoc)
@@ -223,22 +232,48 @@ Partial Public Class clsBatch
                          Dim dY As Double = 0
                          For Each sName As String In colNames
                              Dim oRef As Object = oSpace.InsertBlock(New Double() {0, 0, 0}, sName, 1, 1, 1, 0)
-                             Dim dMin() As Double = Nothing
-                             Dim dMax() As Double = Nothing
-                             GetExtents(oRef, dMin, dMax)
-                             ' Its top left corner goes to (0, dY).
-                             oRef.Move(New Double() {dMin(0), dMax(1), 0}, New Double() {0, dY, 0})
-                             dY -= dMax(1) - dMin(1)
-                             If m_frm.chkInsertAllBlocks_InsertTextWithBlockNames.Checked Then
-                                 oSpace.AddText(sName, New Double() {dMax(0) - dMin(0) + dNameOffset, dY, 0}, dNameHeight)
+                             Dim oStates As Object = Nothing
+                             If m_frm.chkInsertAllBlocks_InsertDynamicBlocksInAllTheirStates.Checked AndAlso oRef.IsDynamicBlock Then
+                                 For Each oProperty As Object In oRef.GetDynamicBlockProperties
+                                     If oStates Is Nothing AndAlso Not oProperty.ReadOnly AndAlso UBound(oProperty.AllowedValues) >= 0 Then oStates = oProperty
+                                 Next
                              End If
-                             AddBatchResult(oDoc.FullName, sName, PointText(oRef.InsertionPoint), oRef.Handle)
-                             dY -= dOffset
+                             Dim oValues() As Object = If(oStates Is Nothing, New Object() {Nothing}, CType(oStates.AllowedValues, Object()))
+                             Dim dX As Double = 0
+                             Dim dBottom As Double = dY
+                             For i As Integer = 0 To oValues.Length - 1
+                                 If i > 0 Then oRef = oSpace.InsertBlock(New Double() {0, 0, 0}, sName, 1, 1, 1, 0)
+                                 If oStates IsNot Nothing Then DynamicProperty(oRef, oStates.PropertyName).Value = oValues(i)
+                                 Dim dMin() As Double = Nothing
+                                 Dim dMax() As Double = Nothing
+                                 GetExtents(oRef, dMin, dMax)
+                                 ' Its top left corner goes to (dX, dY).
+                                 oRef.Move(New Double() {dMin(0), dMax(1), 0}, New Double() {dX, dY, 0})
+                                 dBottom = Math.Min(dBottom, dY - (dMax(1) - dMin(1)))
+                                 If oStates IsNot Nothing AndAlso m_frm.chkInsertAllBlocks_InsertDynStatesNames.Checked Then
+                                     oSpace.AddText(CStr(oValues(i)), New Double() {dX, dY - (dMax(1) - dMin(1)) - dStateHeight, 0}, dStateHeight)
+                                     dBottom = Math.Min(dBottom, dY - (dMax(1) - dMin(1)) - dStateHeight)
+                                 End If
+                                 dX += dMax(0) - dMin(0) + dStatesOffset
+                                 AddBatchResult(oDoc.FullName, sName, PointText(oRef.InsertionPoint), oRef.Handle)
+                             Next
+                             If m_frm.chkInsertAllBlocks_InsertTextWithBlockNames.Checked Then
+                                 oSpace.AddText(sName, New Double() {dX - dStatesOffset + dNameOffset, dBottom, 0}, dNameHeight)
+                             End If
+                             dY = dBottom - dOffset
                          Next
                          oDoc.Save()
                          Return "Done."
                      End Function)
     End Sub
+
+    ''' <summary>The dynamic property of that name of a block reference; Nothing when it has none.</summary>
+    Private Function DynamicProperty(ByVal oRef As Object, ByVal sName As String) As Object
+        For Each oProperty As Object In oRef.GetDynamicBlockProperties
+            If oProperty.PropertyName = sName Then Return oProperty
+        Next
+        Return Nothing
+    End Function
 
     ''' <summary>The block definition of that name (any case); Nothing when the drawing has none.</summary>
     Private Function FindBlock(ByVal oDoc As Object, ByVal sName As String) As Object

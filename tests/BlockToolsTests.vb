@@ -30,13 +30,15 @@ Public Class BlockToolsTests
     End Sub
 
     ''' <summary>A drawing from space-separated code/value pairs: the Model and Layout1 layouts with
-    ''' their block records, the blocks and the entities given (67 1 = paper space).</summary>
-    Private Shared Function WriteDxf(ByVal sFolder As String, ByVal sName As String, ByVal sBlocks As String, ByVal sEntities As String) As String
+    ''' their block records, the blocks and the entities given (67 1 = paper space), and more block
+    ''' records and objects when given.</summary>
+    Private Shared Function WriteDxf(ByVal sFolder As String, ByVal sName As String, ByVal sBlocks As String, ByVal sEntities As String,
+                                     Optional ByVal sRecords As String = "", Optional ByVal sObjects As String = "") As String
         Dim sDxf As String = "0 SECTION 2 HEADER 9 $HANDSEED 5 100 9 $TILEMODE 70 1 0 ENDSEC " &
-            "0 SECTION 2 TABLES 0 TABLE 2 BLOCK_RECORD 5 1 0 BLOCK_RECORD 5 2 2 *Paper_Space 0 BLOCK_RECORD 5 4 2 *Model_Space 0 ENDTAB 0 ENDSEC " &
+            "0 SECTION 2 TABLES 0 TABLE 2 BLOCK_RECORD 5 1 0 BLOCK_RECORD 5 2 2 *Paper_Space 0 BLOCK_RECORD 5 4 2 *Model_Space " & sRecords & " 0 ENDTAB 0 ENDSEC " &
             "0 SECTION 2 BLOCKS 0 BLOCK 2 *Paper_Space 70 0 10 0 20 0 0 ENDBLK " & sBlocks & " 0 ENDSEC 0 SECTION 2 ENTITIES " & sEntities & " 0 ENDSEC " &
             "0 SECTION 2 OBJECTS 0 LAYOUT 5 3 100 AcDbPlotSettings 100 AcDbLayout 1 Layout1 71 1 330 2 " &
-            "0 LAYOUT 5 6 100 AcDbPlotSettings 100 AcDbLayout 1 Model 71 0 330 4 0 ENDSEC 0 EOF"
+            "0 LAYOUT 5 6 100 AcDbPlotSettings 100 AcDbLayout 1 Model 71 0 330 4 " & sObjects & " 0 ENDSEC 0 EOF"
         Dim sFile As String = Path.Combine(sFolder, sName)
         File.WriteAllText(sFile, String.Join(vbLf, sDxf.Split({" "c}, StringSplitOptions.RemoveEmptyEntries)) & vbLf)
         Return sFile
@@ -61,6 +63,12 @@ Public Class BlockToolsTests
 
     Private Const BOX As String = "0 BLOCK 2 A 70 0 10 0 20 0 0 LINE 8 0 10 0 20 0 11 1 21 2 0 ENDBLK "
     Private Const RING As String = "0 BLOCK 2 B 70 0 10 0 20 0 0 CIRCLE 8 0 10 0 20 0 40 1 0 ENDBLK "
+    ''' <summary>Block DYN (0..1 x 0..2) made dynamic as AutoCAD writes it: a visibility parameter with
+    ''' the states Open and Closed under its record's ACAD_ENHANCEDBLOCK evaluation graph.</summary>
+    Private Const DYN As String = "0 BLOCK 2 DYN 70 0 10 0 20 0 0 LINE 8 0 10 0 20 0 11 1 21 2 0 ENDBLK "
+    Private Const DYN_RECORD As String = "0 BLOCK_RECORD 5 30 102 {ACAD_XDICTIONARY 360 31 102 } 2 DYN"
+    Private Const DYN_OBJECTS As String = "0 DICTIONARY 5 31 330 30 3 ACAD_ENHANCEDBLOCK 360 32 0 ACAD_EVALUATION_GRAPH 5 32 330 31 " &
+        "0 BLOCKVISIBILITYPARAMETER 5 33 330 32 100 AcDbBlockVisibilityParameter 301 Visibility1 92 2 303 Open 94 0 95 0 303 Closed 94 0 95 0"
     Private Const DOOR_TAG As String = "0 ATTDEF 8 0 10 0 20 0 40 1 1 x 100 AcDbAttributeDefinition 3 No 2 NUMBER 70 0 "
     ''' <summary>acad running the drawings (the last one active) and a Form1 connected to it;
     ''' Dispose closes the form and stops acad and the other process (Excel) if any.</summary>
@@ -220,6 +228,37 @@ Public Class BlockToolsTests
         ' A: 0..1 x 0..2 from (0, 0) down; B: -1..1 x -1..1 from (0, -2 - 1) down.
         Assert.Equal({"A 0 -2", "B 1 -4"}, Values(sPlan, "INSERT", 2, 10, 20))
         Assert.Equal({"A 1.5 -2 0.25", "B 2.5 -5 0.25"}, Values(sPlan, "TEXT", 1, 10, 20, 40))
+    End Sub
+
+    <Fact>
+    Public Sub InsertAllBlocks_InsertsADynamicBlockInEachStateWithTheStatesNames()
+        Dim sPlan As String = WriteDxf(NewFolder(), "plan.dxf", DYN, "", DYN_RECORD, DYN_OBJECTS)
+        Using o As New Session({sPlan})
+            o.Frm.txtInsertAllBlocks_OffsetBetweenDynamicBlocksStates.Text = "1"
+            o.Frm.txtInsertAllBlocks_Height_BlockState.Text = "0.5"
+            o.Frm.chkInsertAllBlocks_InsertTextWithBlockNames.Checked = False
+            o.Frm.chkInsertAllBlocks_InsertDynamicBlocksInAllTheirStates.Checked = True
+            o.Frm.chkInsertAllBlocks_InsertDynStatesNames.Checked = True
+            Assert.Equal(2, o.Run("Insert All Blocks").Count)
+        End Using
+        Assert.Equal({"DYN 0 -2 Open", "DYN 2 -2 Closed"}, Values(sPlan, "INSERT", 2, 10, 20, 1000))
+        Assert.Equal({"Open 0 -2.5 0.5", "Closed 2 -2.5 0.5"}, Values(sPlan, "TEXT", 1, 10, 20, 40))
+    End Sub
+
+    <Fact>
+    Public Sub ReplaceBlocks_KeepsTheOldReferencesDynamicPropertyValues()
+        Dim sFolder As String = NewFolder()
+        Dim sLibrary As String = WriteDxf(sFolder, "library.dxf", DYN, "", DYN_RECORD, DYN_OBJECTS)
+        Dim sPlan As String = WriteDxf(sFolder, "plan.dxf", DYN, "0 INSERT 5 20 8 0 2 DYN 10 4 20 5 1001 Visibility1 1000 Closed", DYN_RECORD, DYN_OBJECTS)
+        Using o As New Session({sLibrary, sPlan})
+            o.Frm.txtReplaceBlocks_SourceDrawing.Text = sLibrary
+            o.Frm.txtReplaceBlocks_Suffix.Text = "_old"
+            o.Frm.chkReplaceBlocks_ModelSpace.Checked = True
+            o.Frm.chkReplaceBlocks_DeleteMatchedReferences.Checked = True
+            o.Frm.chkReplaceBlocks_PreserveDynamicPropValues.Checked = True
+            Assert.Single(o.Run("Replace Blocks"))
+        End Using
+        Assert.Equal({"DYN 4 5 Closed"}, Values(sPlan, "INSERT", 2, 10, 20, 1000))
     End Sub
 
 End Class

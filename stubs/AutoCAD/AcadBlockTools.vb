@@ -5,7 +5,7 @@
 ' Extents are in the XY plane, from the geometry the DXF groups hold: LINE, CIRCLE, ARC,
 ' TEXT/ATTRIB, LWPOLYLINE and INSERT (its block's entities placed by the reference, with its
 ' visible attributes); of any other entity its first point (10/20) only. There are no fonts here:
-' a character is taken as wide as the text is high. Dynamic blocks are not modelled.
+' a character is taken as wide as the text is high. Dynamic blocks: AcadDynamicBlocks.vb.
 
 Imports System.Globalization
 Imports System.Runtime.InteropServices
@@ -217,6 +217,7 @@ Partial Public Class AcadDocument
                                     New DxfPair(100, "AcDbBlockTableRecord"), New DxfPair(2, sName)})
             oTables.Insert(oTables.FindIndex(iTable, Function(o) o.Type = "ENDTAB"), oRecord)
             sRecord = oRecord.Handle
+            Drawing.CopyVisibilityParameters(sName, oDrawing, sRecord)
         End If
         Dim iStart, iEnd As Integer
         Dim oList As List(Of DxfObject) = Drawing.BlockRange(sName, iStart, iEnd)
