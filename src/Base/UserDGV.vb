@@ -17,12 +17,20 @@ Namespace Base
 
         Public Sub New()
             btnClearList.Text = "Clear List"
-            btnClearList.Dock = DockStyle.Bottom
+            btnClearList.Size = New Size(108, 19)
+            btnClearList.FlatStyle = FlatStyle.System
             DataGridView1.Dock = DockStyle.Fill
             GroupBox1.Dock = DockStyle.Fill
+            ' Room under the grid for the small Clear List button in the middle and the owner's own
+            ' buttons beside it.
+            GroupBox1.Padding = New Padding(3, 3, 3, 24)
             GroupBox1.Controls.Add(DataGridView1)
             GroupBox1.Controls.Add(btnClearList)
             Controls.Add(GroupBox1)
+        End Sub
+
+        Private Sub GroupBox1_Resize(ByVal sender As Object, ByVal e As EventArgs) Handles GroupBox1.Resize
+            btnClearList.Location = New Point((GroupBox1.Width - btnClearList.Width) \ 2, GroupBox1.Height - btnClearList.Height - 3)
         End Sub
 
         Private Sub btnClearList_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnClearList.Click
