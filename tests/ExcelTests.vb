@@ -1,8 +1,8 @@
 Imports ClosedXML.Excel
 
 ''' <summary>
-''' Load List from Excel and Export to Excel with the Excel stand-in. Start Batch can't run them yet
-''' (it needs the AutoCAD connection), so the list is read and marked through Form1's own members.
+''' Load List from Excel (through Start Batch with the Zip action, which needs no AutoCAD) and Export
+''' to Excel, with the Excel stand-in; the list's options and reports through Form1's own reader.
 ''' </summary>
 Public Class ExcelTests
 
@@ -62,24 +62,29 @@ Public Class ExcelTests
                 Assert.Equal(sFile, sListed)
                 Assert.Equal(sFile, frm.txtReadDataFromExcelFile.Text)
 
+                File.WriteAllText(Path.Combine(sFolder, "a.dwg"), "0" & vbLf & "EOF")
+                frm.tabFileSelection.SelectedTab = frm.tabFileSelection.TabPages.Cast(Of TabPage).First(Function(p) p.Text = "Load List from Excel")
                 frm.txtReadSheetNumber.Text = "1"
                 frm.txtReadLookUpColumn.Text = "A"
                 frm.txtReadStartAtRow.Text = "2"
                 frm.optUseFolderLoadList.Checked = True
                 frm.txtLoadListfromExcel_UseFolder.Text = sFolder
                 frm.optDuplicatesExcelNo.Checked = True
-                Dim dt As DataTable = CType(CallPrivate(frm, "ReadCellsFromExcelFile"), DataTable)
-                Assert.Equal({"Path and File Name"}, dt.Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName))
-                Assert.Equal({Path.Combine(sFolder, "a.dwg"), Path.Combine(sFolder, "b.dwg")},
-                             dt.Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString))
+                ' Zip over a file list runs without AutoCAD, which the start found missing.
+                Dim sOut As String = NewFolder()
+                frm.tabAction.SelectedTab = frm.TabPage10
+                frm.txtZipFileLocation.Text = sOut
+                frm.radZipFilesIndividually.Checked = True
+                frm.btnStartBatch.Enabled = True
+                frm.btnStartBatch.PerformClick()
 
-                dt.Columns.Add("Status")
-                dt.Rows(0)("Status") = "Done."
-                dt.Rows(1)("Status") = "File not found."
-                CallPrivate(frm, "MarkCellsInExcelFile", dt)
+                Dim dt As DataTable = CType(frm.UserDGV1_BatchResults.DataGridView1.DataSource, DataTable)
+                Assert.Equal({Path.Combine(sFolder, "a.dwg"), Path.Combine(sFolder, "b.dwg")},
+                             dt.Rows.Cast(Of DataRow).Select(Function(r) r("Path and File Name").ToString))
+                Dim sZipped As String = "Zipped: " & Path.Combine(sOut, "a.zip")
                 Using oBook As New XLWorkbook(sFile)
                     Dim oSheet As IXLWorksheet = oBook.Worksheet(1)
-                    Assert.Equal({"", "Done.", "File not found.", "Done.", ""},
+                    Assert.Equal({"", sZipped, "File not found.", sZipped, ""},
                                  Enumerable.Range(1, 5).Select(Function(i) oSheet.Cell(i, 2).GetString))
                 End Using
                 frm.Close()
@@ -103,6 +108,7 @@ Public Class ExcelTests
                 frm.optFileLocationInExcelLoadList.Checked = True
                 frm.optDuplicatesExcelYes.Checked = True
                 Dim dt As DataTable = CType(CallPrivate(frm, "ReadCellsFromExcelFile"), DataTable)
+                Assert.Equal({"Path and File Name"}, dt.Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName))
                 Assert.Equal({"/p/x.dwg", "/p/x.dwg"}, dt.Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString))
 
                 oCloser.Texts.Clear()
