@@ -19,7 +19,7 @@ Partial Public Class Form1
 
     Private Sub ShowSplash()
         Dim splash As New Base.frmSplashScreen
-        splash.ShowDialog()
+        splash.Show()
     End Sub
 
 
@@ -39,10 +39,9 @@ Partial Public Class Form1
                       My.Application.Info.Version.Minor.ToString & " ~ BriteVio"
 
             '--- Display Splash Screen while loading
-            Dim oThread As New System.Threading.Thread(AddressOf ShowSplash)
-            ' ShowSplash calls ShowDialog, which blocks only this extra thread until the splash
-            ' closes. Loading continues on the UI thread meanwhile.
-            oThread.Start()
+            ' The splash is shown without blocking, on the UI thread: under Mono, a form drawn on a
+            ' second UI thread at the same time corrupts the shared font cache and crashes.
+            ShowSplash()
 
             ToolStripStatusLabel1.Text = "Please wait. Initializing!"
             ToolStripStatusLabel1.ForeColor = Color.White

@@ -21,7 +21,7 @@ Public Class DialogCloser
 
     Private Sub m_oTimer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles m_oTimer.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If f Is m_oMain OrElse Not f.Visible OrElse TypeOf f Is Batch_Plot_DWG.Form1 Then Continue For
+            If f Is m_oMain OrElse Not f.Visible OrElse TypeOf f Is Batch_Plot_DWG.Form1 OrElse TypeOf f Is Base.frmSplashScreen Then Continue For
             Dim fld As FieldInfo = f.GetType.GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
             If fld IsNot Nothing Then
                 Texts.Add(CStr(fld.GetValue(f)))

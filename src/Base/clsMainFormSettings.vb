@@ -55,10 +55,7 @@ Namespace Base
     Public Class frmSplashScreen
         Inherits Form
 
-        ' A thread timer: the splash runs its own modal loop on an extra thread, where a form timer
-        ' does not tick under Mono. Close is asked again every half second, because under Mono it
-        ' takes effect only once no other modal dialog is open.
-        Private m_oTimer As Threading.Timer
+        Private WithEvents m_oTimer As New Timer With {.Interval = 3000}
 
         Public Sub New()
             Dim oAssembly As Reflection.Assembly = If(Reflection.Assembly.GetEntryAssembly(), Reflection.Assembly.GetExecutingAssembly())
@@ -74,11 +71,12 @@ Namespace Base
         End Sub
 
         Private Sub frmSplashScreen_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
-            m_oTimer = New Threading.Timer(Sub() If Visible Then BeginInvoke(New MethodInvoker(AddressOf Close)), Nothing, 3000, 500)
+            m_oTimer.Start()
         End Sub
 
-        Private Sub frmSplashScreen_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
-            m_oTimer.Dispose()
+        Private Sub m_oTimer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles m_oTimer.Tick
+            m_oTimer.Stop()
+            Close()
         End Sub
 
     End Class
