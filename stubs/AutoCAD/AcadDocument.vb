@@ -101,12 +101,31 @@ Partial Public Class AcadDocument
     ''' application's. Numbers come back typed by their group code; points as Double().</summary>
     Public Function GetVariable(ByVal Name As String) As Object
         Dim oPairs As List(Of DxfPair) = Drawing.HeaderVariable("$" & Name)
+        If oPairs Is Nothing AndAlso (Name.ToUpper = "EXTMIN" OrElse Name.ToUpper = "EXTMAX") Then Return ModelExtents(Name.ToUpper = "EXTMIN")
         If oPairs Is Nothing Then
             If Not AcadApplication.s_oSysVars.ContainsKey(Name) Then Throw New ArgumentException("Unknown system variable " & Name)
             Return AcadApplication.s_oSysVars(Name)
         End If
         If oPairs.Count > 1 Then Return oPairs.Select(Function(p) Double.Parse(p.Value, CultureInfo.InvariantCulture)).ToArray
         Return DxfValue(oPairs(0))
+    End Function
+
+    ''' <summary>EXTMIN or EXTMAX of a drawing whose header has none: the corner of its model space
+    ''' entities' extents (AutoCAD's empty extents when none has any).</summary>
+    Private Function ModelExtents(ByVal bMin As Boolean) As Double()
+        Dim dCorner() As Double = If(bMin, New Double() {1.0E+20, 1.0E+20, 1.0E+20}, New Double() {-1.0E+20, -1.0E+20, -1.0E+20})
+        For Each oEntity As AcadEntity In ModelSpace
+            Dim oMin As Object = Nothing, oMax As Object = Nothing
+            Try
+                oEntity.GetBoundingBox(oMin, oMax)
+            Catch ex As COMException
+                Continue For
+            End Try
+            For i As Integer = 0 To 2
+                dCorner(i) = If(bMin, Math.Min(dCorner(i), oMin(i)), Math.Max(dCorner(i), oMax(i)))
+            Next
+        Next
+        Return dCorner
     End Function
 
     Public Sub SetVariable(ByVal Name As String, ByVal Value As Object)
