@@ -41,6 +41,12 @@ Namespace Base
             End If
         End Sub
 
+        ' Mono's grid keeps its first shown column when columns go (a new or no DataSource) and, scrolled
+        ' sideways, then fails to paint; the first cell made current scrolls it back to the left.
+        Private Sub DataGridView1_ColumnRemoved(ByVal sender As Object, ByVal e As DataGridViewColumnEventArgs) Handles DataGridView1.ColumnRemoved
+            If DataGridView1.ColumnCount > 0 AndAlso DataGridView1.RowCount > 0 Then DataGridView1.CurrentCell = DataGridView1(0, 0)
+        End Sub
+
         Private Sub DataGridView1_DragEnter(ByVal sender As Object, ByVal e As DragEventArgs) Handles DataGridView1.DragEnter
             If e.Data.GetDataPresent(DataFormats.FileDrop) Then e.Effect = DragDropEffects.Copy
         End Sub
