@@ -20,22 +20,6 @@ Public Class AutoCADTests
         Return sFile
     End Function
 
-    ''' <summary>Starts "the running AutoCAD" with these drawings open, the last one active.</summary>
-    Private Shared Function StartAcad(ByVal ParamArray sFiles() As String) As Process
-        Dim sLauncher As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "stubs", "AutoCAD", "acad")
-        Dim oInfo As New ProcessStartInfo("sh", """" & sLauncher & """ " & String.Join(" ", sFiles.Select(Function(s) """" & s & """"))) With {
-            .UseShellExecute = False, .RedirectStandardOutput = True}
-        Using oLauncher As Process = Process.Start(oInfo)
-            Return Process.GetProcessById(CInt(oLauncher.StandardOutput.ReadToEnd.Trim))
-        End Using
-    End Function
-
-    Private Shared Sub StopAcad(ByVal oAcad As Process)
-        If oAcad.HasExited Then Exit Sub
-        oAcad.Kill()
-        oAcad.WaitForExit()
-    End Sub
-
     Private Shared Function Batch(ByVal frm As Batch_Plot_DWG.Form1) As Batch_Plot_DWG.clsBatch
         Return CType(frm.GetType.GetProperty("m_cBatch", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(frm), Batch_Plot_DWG.clsBatch)
     End Function
@@ -46,10 +30,6 @@ Public Class AutoCADTests
             Select(Function(r) String.Join("|", r.ItemArray.Select(Function(o) o.ToString).Where(Function(s) s <> ""))).ToArray
     End Function
 
-    Private Shared Function Statuses(ByVal frm As Batch_Plot_DWG.Form1) As String()
-        Return Batch(frm).dtFiles.Rows.Cast(Of DataRow).Select(Function(r) r("Status").ToString).ToArray
-    End Function
-
     <Fact>
     Public Sub Start_AsksWithNoOrSeveralAcadAndConnectsToOne()
         Using oCloser As New DialogCloser With {.Answer = DialogResult.Cancel}
@@ -58,8 +38,8 @@ Public Class AutoCADTests
             Assert.False(frm.btnStartBatch.Enabled)
             frm.Close()
         End Using
-        Dim oAcad1 As Process = StartAcad(WriteDrawing(NewFolder(), "a.dxf", DXF_A))
-        Dim oAcad2 As Process = StartAcad()
+        Dim oAcad1 As Process = StartStandIn("stubs/AutoCAD/acad", "acad", WriteDrawing(NewFolder(), "a.dxf", DXF_A))
+        Dim oAcad2 As Process = StartStandIn("stubs/AutoCAD/acad", "acad")
         Try
             Using oCloser As New DialogCloser With {.Answer = DialogResult.Cancel}
                 Dim frm As Batch_Plot_DWG.Form1 = ShowForm1(oCloser)
@@ -67,7 +47,7 @@ Public Class AutoCADTests
                 Assert.False(frm.btnStartBatch.Enabled)
                 frm.Close()
 
-                StopAcad(oAcad2)
+                QuitStandIn(oAcad2)
                 oCloser.Texts.Clear()
                 frm = ShowForm1(oCloser)
                 Assert.DoesNotContain(oCloser.Texts, Function(s) s.Contains("AutoCAD"))
@@ -78,8 +58,8 @@ Public Class AutoCADTests
                 frm.Close()
             End Using
         Finally
-            StopAcad(oAcad1)
-            StopAcad(oAcad2)
+            QuitStandIn(oAcad1)
+            QuitStandIn(oAcad2)
         End Try
     End Sub
 
@@ -89,7 +69,7 @@ Public Class AutoCADTests
         Dim sA As String = WriteDrawing(sFolder, "a.dxf", DXF_A)
         Dim sB As String = WriteDrawing(sFolder, "b.dxf", DXF_B)
         Dim sMissing As String = Path.Combine(sFolder, "missing.dxf")
-        Dim oAcad As Process = StartAcad(sA)
+        Dim oAcad As Process = StartStandIn("stubs/AutoCAD/acad", "acad", sA)
         Try
             Using oCloser As New DialogCloser With {.Answer = DialogResult.Cancel}
                 Dim frm As Batch_Plot_DWG.Form1 = ShowForm1(oCloser)
@@ -109,7 +89,7 @@ Public Class AutoCADTests
                 frm.Close()
             End Using
         Finally
-            StopAcad(oAcad)
+            QuitStandIn(oAcad)
         End Try
     End Sub
 
@@ -118,7 +98,7 @@ Public Class AutoCADTests
         Dim sFolder As String = NewFolder()
         Dim sB As String = WriteDrawing(sFolder, "b.dxf", DXF_B)
         Dim sA As String = WriteDrawing(sFolder, "a.dxf", DXF_A)
-        Dim oAcad As Process = StartAcad(sB, sA)
+        Dim oAcad As Process = StartStandIn("stubs/AutoCAD/acad", "acad", sB, sA)
         Try
             Using oCloser As New DialogCloser With {.Answer = DialogResult.No}
                 Dim frm As Batch_Plot_DWG.Form1 = ShowForm1(oCloser)
@@ -151,7 +131,7 @@ Public Class AutoCADTests
                 frm.Close()
             End Using
         Finally
-            StopAcad(oAcad)
+            QuitStandIn(oAcad)
         End Try
     End Sub
 

@@ -7,28 +7,6 @@ Imports ClosedXML.Excel
 ''' </summary>
 Public Class BlockToolsTests
 
-    Private Shared ReadOnly s_sRoot As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..")
-
-    ''' <summary>Runs a launcher (stubs/AutoCAD/acad, stubs/Excel/excel) and returns its process
-    ''' once it runs under its name (the launcher gives its id before that).</summary>
-    Private Shared Function Launch(ByVal sLauncher As String, ByVal sName As String, ByVal ParamArray sFiles() As String) As Process
-        Dim oInfo As New ProcessStartInfo("bash", """" & Path.Combine(s_sRoot, sLauncher) & """ " & String.Join(" ", sFiles.Select(Function(s) """" & s & """"))) With {
-            .UseShellExecute = False, .RedirectStandardOutput = True}
-        Dim iId As Integer
-        Using oLauncher As Process = Process.Start(oInfo)
-            iId = CInt(oLauncher.StandardOutput.ReadToEnd.Trim)
-        End Using
-        Do Until Process.GetProcessesByName(sName).Any(Function(p) p.Id = iId)
-            Threading.Thread.Sleep(20)
-        Loop
-        Return Process.GetProcessById(iId)
-    End Function
-
-    Private Shared Sub Quit(ByVal oProcess As Process)
-        oProcess.Kill()
-        oProcess.WaitForExit()
-    End Sub
-
     ''' <summary>A drawing from space-separated code/value pairs: the Model and Layout1 layouts with
     ''' their block records, the blocks and the entities given (67 1 = paper space), and more block
     ''' records and objects when given.</summary>
@@ -81,7 +59,7 @@ Public Class BlockToolsTests
 
         Public Sub New(ByVal sFiles() As String, Optional ByVal oOther As Process = Nothing)
             m_oOther = oOther
-            m_oAcad = Launch("stubs/AutoCAD/acad", "acad", sFiles)
+            m_oAcad = StartStandIn("stubs/AutoCAD/acad", "acad", sFiles)
             Frm = ShowForm1(Closer)
             Closer.Texts.Clear()
         End Sub
@@ -107,8 +85,8 @@ Public Class BlockToolsTests
         Public Sub Dispose() Implements IDisposable.Dispose
             Frm.Close()
             Closer.Dispose()
-            Quit(m_oAcad)
-            If m_oOther IsNot Nothing Then Quit(m_oOther)
+            QuitStandIn(m_oAcad)
+            If m_oOther IsNot Nothing Then QuitStandIn(m_oOther)
         End Sub
     End Class
 
@@ -125,7 +103,7 @@ Public Class BlockToolsTests
             Next
             oBook.SaveAs(sBook)
         End Using
-        Using o As New Session({sPlan}, Launch("stubs/Excel/excel", "EXCEL", sBook))
+        Using o As New Session({sPlan}, StartStandIn("stubs/Excel/excel", "EXCEL", sBook))
             ' A mistake the check catches: no Old Name Column.
             o.Frm.txtRenameBlockDefinitions_ExcelFile.Text = sBook
             o.Frm.txtRenameBlockDefinitions_OldNameColumn.Text = ""

@@ -6,21 +6,6 @@ Imports ClosedXML.Excel
 ''' </summary>
 Public Class ExcelTests
 
-    ''' <summary>Starts "Excel" with the workbooks open, as a user does with stubs/Excel/excel.</summary>
-    Private Shared Function StartExcel(ByVal ParamArray sFiles() As String) As Process
-        Dim sLauncher As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "stubs", "Excel", "excel")
-        Dim oInfo As New ProcessStartInfo("bash", """" & sLauncher & """ " & String.Join(" ", sFiles.Select(Function(s) """" & s & """"))) With {
-            .UseShellExecute = False, .RedirectStandardOutput = True}
-        Using oLauncher As Process = Process.Start(oInfo)
-            Return Process.GetProcessById(CInt(oLauncher.StandardOutput.ReadToEnd.Trim))
-        End Using
-    End Function
-
-    Private Shared Sub QuitExcel(ByVal oExcel As Process)
-        oExcel.Kill()
-        oExcel.WaitForExit()
-    End Sub
-
     Private Shared Function MakeWorkbook(ByVal sFolder As String) As String
         Dim sFile As String = Path.Combine(sFolder, "list.xlsx")
         Using oBook As New XLWorkbook
@@ -41,7 +26,7 @@ Public Class ExcelTests
     Public Sub LoadListFromExcel_ReadsTheChosenWorkbookAndWritesStatusesBesideTheNames()
         Dim sFolder As String = NewFolder()
         Dim sFile As String = MakeWorkbook(sFolder)
-        Dim oExcel As Process = StartExcel(sFile)
+        Dim oExcel As Process = StartStandIn("stubs/Excel/excel", "EXCEL", sFile)
         Try
             Using oCloser As New DialogCloser With {.Answer = DialogResult.Cancel}
                 Dim frm As Batch_Plot_DWG.Form1 = ShowForm1(oCloser)
@@ -90,14 +75,14 @@ Public Class ExcelTests
                 frm.Close()
             End Using
         Finally
-            QuitExcel(oExcel)
+            QuitStandIn(oExcel)
         End Try
     End Sub
 
     <Fact>
     Public Sub LoadListFromExcel_KeepsPathsAndDuplicatesOnRequestAndReportsWhatCantBeRead()
         Dim sFile As String = MakeWorkbook(NewFolder())
-        Dim oExcel As Process = StartExcel(sFile)
+        Dim oExcel As Process = StartStandIn("stubs/Excel/excel", "EXCEL", sFile)
         Try
             Using oCloser As New DialogCloser With {.Answer = DialogResult.Cancel}
                 Dim frm As Batch_Plot_DWG.Form1 = ShowForm1(oCloser)
@@ -122,7 +107,7 @@ Public Class ExcelTests
                 frm.Close()
             End Using
         Finally
-            QuitExcel(oExcel)
+            QuitStandIn(oExcel)
         End Try
     End Sub
 

@@ -8,20 +8,6 @@ Public Class PlotZipTests
 
     Private Const PLOTTER As String = "Large Format Plotter 36in.pc3"
 
-    ''' <summary>Starts "AutoCAD" (stubs/AutoCAD/acad) and returns its process.</summary>
-    Private Shared Function StartAcad() As Process
-        Dim sLauncher As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "stubs", "AutoCAD", "acad")
-        Dim oInfo As New ProcessStartInfo("sh", """" & sLauncher & """") With {.UseShellExecute = False, .RedirectStandardOutput = True}
-        Using oLauncher As Process = Process.Start(oInfo)
-            Return Process.GetProcessById(CInt(oLauncher.StandardOutput.ReadToEnd.Trim))
-        End Using
-    End Function
-
-    Private Shared Sub QuitAcad(ByVal oAcad As Process)
-        oAcad.Kill()
-        oAcad.WaitForExit()
-    End Sub
-
     ''' <summary>A drawing (ASCII DXF) with extents dWidth x dHeight, the text "MODEL name" in model
     ''' space and "SHEET name" on its layout Layout1, and an xref block for each path given.</summary>
     Private Shared Function MakeDrawing(ByVal sFolder As String, ByVal sName As String, ByVal iWidth As Integer, ByVal iHeight As Integer,
@@ -47,10 +33,6 @@ Public Class PlotZipTests
         Return sRecords
     End Function
 
-    Private Shared Function Statuses(ByVal frm As Batch_Plot_DWG.Form1) As String()
-        Return CType(frm.UserDGV1_BatchResults.DataGridView1.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) r("Status").ToString).ToArray
-    End Function
-
     Private Shared Sub AddDrawings(ByVal frm As Batch_Plot_DWG.Form1, ByVal ParamArray sPaths() As String)
         frm.UserDGV_DragDrop.DataGridView1.Rows.Clear()
         For Each sPath As String In sPaths
@@ -64,7 +46,7 @@ Public Class PlotZipTests
         Directory.CreateDirectory(Path.Combine(sFolder, "xrefs"))
         MakeDrawing(Path.Combine(sFolder, "xrefs"), "part.dxf", 10, 10)
         Dim sDrawing As String = MakeDrawing(sFolder, "house.dxf", 100, 50, "xrefs\part.dxf", "gone.dwg")
-        Dim oAcad As Process = StartAcad()
+        Dim oAcad As Process = StartStandIn("stubs/AutoCAD/acad", "acad")
         Try
             Using oCloser As New DialogCloser With {.Answer = DialogResult.Yes}
                 Dim frm As Batch_Plot_DWG.Form1 = ShowForm1(oCloser)
@@ -103,7 +85,7 @@ Public Class PlotZipTests
                 frm.Close()
             End Using
         Finally
-            QuitAcad(oAcad)
+            QuitStandIn(oAcad)
         End Try
     End Sub
 
@@ -112,7 +94,7 @@ Public Class PlotZipTests
         Dim sFolder As String = NewFolder()
         Dim sWide As String = MakeDrawing(sFolder, "wide.dxf", 100, 50)
         Dim sTall As String = MakeDrawing(sFolder, "tall.dxf", 50, 100)
-        Dim oAcad As Process = StartAcad()
+        Dim oAcad As Process = StartStandIn("stubs/AutoCAD/acad", "acad")
         Try
             Using oCloser As New DialogCloser With {.Answer = DialogResult.Yes}
                 Dim frm As Batch_Plot_DWG.Form1 = ShowForm1(oCloser)
@@ -143,7 +125,7 @@ Public Class PlotZipTests
                 frm.Close()
             End Using
         Finally
-            QuitAcad(oAcad)
+            QuitStandIn(oAcad)
         End Try
     End Sub
 
@@ -153,7 +135,7 @@ Public Class PlotZipTests
         Dim sOut As String = NewFolder()
         Dim sA As String = MakeDrawing(sFolder, "a.dxf", 100, 50)
         Dim sB As String = MakeDrawing(sFolder, "b.dxf", 100, 50)
-        Dim oAcad As Process = StartAcad()
+        Dim oAcad As Process = StartStandIn("stubs/AutoCAD/acad", "acad")
         Try
             Using oCloser As New DialogCloser With {.Answer = DialogResult.OK}
                 Dim frm As Batch_Plot_DWG.Form1 = ShowForm1(oCloser)
@@ -186,7 +168,7 @@ Public Class PlotZipTests
                 frm.Close()
             End Using
         Finally
-            QuitAcad(oAcad)
+            QuitStandIn(oAcad)
         End Try
     End Sub
 

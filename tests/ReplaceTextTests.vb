@@ -5,26 +5,6 @@
 ''' </summary>
 Public Class ReplaceTextTests
 
-    ''' <summary>Starts a stand-in with its launcher (stubs/AutoCAD/acad, stubs/Excel/excel); its
-    ''' process, once it runs under its name.</summary>
-    Private Shared Function Start(ByVal sStandIn As String, ByVal sName As String, ByVal ParamArray sFiles() As String) As Process
-        Dim sLauncher As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "stubs", sStandIn, sName.ToLower)
-        Dim oInfo As New ProcessStartInfo("bash", String.Join(" ", {sLauncher}.Concat(sFiles).Select(Function(s) """" & s & """"))) With {
-            .UseShellExecute = False, .RedirectStandardOutput = True}
-        Using oLauncher As Process = Process.Start(oInfo)
-            Dim iPid As Integer = CInt(oLauncher.StandardOutput.ReadToEnd.Trim)
-            Do Until Process.GetProcessesByName(sName).Any(Function(p) p.Id = iPid)
-                Threading.Thread.Sleep(20)
-            Loop
-            Return Process.GetProcessById(iPid)
-        End Using
-    End Function
-
-    Private Shared Sub Quit(ByVal oProcess As Process)
-        oProcess.Kill()
-        oProcess.WaitForExit()
-    End Sub
-
     Private Shared Function MakeDrawing(ByVal sFile As String, ByVal ParamArray sTexts() As String) As String
         Dim fnText As Func(Of String, String, String) = Function(sGroups, sText) "0|TEXT|" & sGroups & "|100|AcDbText|1|" & sText & "|"
         Dim sPairs As String = "0|SECTION|2|BLOCKS|0|BLOCK|5|20|2|TITLE|70|2|" & fnText("5|25|8|0", sTexts(0)) & "0|ENDBLK|5|21|0|ENDSEC|" &
@@ -59,7 +39,7 @@ Public Class ReplaceTextTests
 
     Private Shared Sub Run(ByVal oTest As Action(Of Batch_Plot_DWG.Form1, String))
         Dim sFolder As String = NewFolder()
-        Dim oAcad As Process = Start("AutoCAD", "acad")
+        Dim oAcad As Process = StartStandIn("stubs/AutoCAD/acad", "acad")
         Try
             Using oCloser As New DialogCloser With {.Answer = DialogResult.Cancel}
                 Dim frm As Batch_Plot_DWG.Form1 = ShowForm1(oCloser)
@@ -69,7 +49,7 @@ Public Class ReplaceTextTests
                 frm.Close()
             End Using
         Finally
-            Quit(oAcad)
+            QuitStandIn(oAcad)
         End Try
     End Sub
 
@@ -149,7 +129,7 @@ Public Class ReplaceTextTests
                     oSheet.Cell("C4").Value = "Rev."
                     oBook.SaveAs(sBook)
                 End Using
-                Dim oExcel As Process = Start("Excel", "EXCEL", sBook)
+                Dim oExcel As Process = StartStandIn("stubs/Excel/excel", "EXCEL", sBook)
                 Try
                     frm.radReplace_Text__Multiple_Pairs.Checked = True
                     frm.txtReplace_Text__Select_Source_ExcelFile.Text = sBook
@@ -159,7 +139,7 @@ Public Class ReplaceTextTests
                     Assert.Equal({"a.dxf|Text found|FLOOR 1|L1|NOTES", "a.dxf|Text found|floor|Level|NOTES", "a.dxf|Text found|REV A|Rev. A|TB"},
                                  Rows(StartBatch(frm, sA)))
                 Finally
-                    Quit(oExcel)
+                    QuitStandIn(oExcel)
                 End Try
             End Sub)
     End Sub

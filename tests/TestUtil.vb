@@ -65,4 +65,32 @@ Public Module TestUtil
         Return frm
     End Function
 
+    ''' <summary>Starts a stand-in's launcher (a path under the project folder) with these files and
+    ''' returns its process once it runs as sProcessName.</summary>
+    Public Function StartStandIn(ByVal sLauncher As String, ByVal sProcessName As String, ByVal ParamArray sFiles() As String) As Process
+        sLauncher = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", sLauncher)
+        Dim oInfo As New ProcessStartInfo("bash", String.Join(" ", {sLauncher}.Concat(sFiles).Select(Function(s) """" & s & """"))) With {
+            .UseShellExecute = False, .RedirectStandardOutput = True}
+        Dim iPid As Integer
+        Using oLauncher As Process = Process.Start(oInfo)
+            iPid = CInt(oLauncher.StandardOutput.ReadToEnd.Trim)
+        End Using
+        Do Until Process.GetProcessesByName(sProcessName).Any(Function(p) p.Id = iPid)
+            Threading.Thread.Sleep(20)
+        Loop
+        Return Process.GetProcessById(iPid)
+    End Function
+
+    Public Sub QuitStandIn(ByVal oProcess As Process)
+        If oProcess.HasExited Then Exit Sub
+        oProcess.Kill()
+        oProcess.WaitForExit()
+    End Sub
+
+    ''' <summary>The Status of each drawing of the batch's file list.</summary>
+    Public Function Statuses(ByVal frm As Batch_Plot_DWG.Form1) As String()
+        Dim cBatch As Batch_Plot_DWG.clsBatch = CType(frm.GetType.GetProperty("m_cBatch", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(frm), Batch_Plot_DWG.clsBatch)
+        Return cBatch.dtFiles.Rows.Cast(Of DataRow).Select(Function(r) r("Status").ToString).ToArray
+    End Function
+
 End Module

@@ -50,13 +50,7 @@ Public Class ToolsTests
     ''' Start Batch and returns the Batch Results.</summary>
     Private Shared Function RunJob(ByVal sOpen() As String, ByVal sFiles() As String, ByVal fnTab As Func(Of Batch_Plot_DWG.Form1, TabPage),
                                    Optional ByVal fnSetup As Action(Of Batch_Plot_DWG.Form1) = Nothing) As DataTable
-        Dim sLauncher As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "stubs", "AutoCAD", "acad")
-        Dim oInfo As New ProcessStartInfo("sh", """" & sLauncher & """ " & String.Join(" ", sOpen.Select(Function(s) """" & s & """"))) With {
-            .UseShellExecute = False, .RedirectStandardOutput = True}
-        Dim oAcad As Process
-        Using oLauncher As Process = Process.Start(oInfo)
-            oAcad = Process.GetProcessById(CInt(oLauncher.StandardOutput.ReadToEnd.Trim))
-        End Using
+        Dim oAcad As Process = StartStandIn("stubs/AutoCAD/acad", "acad", sOpen)
         Try
             Using oCloser As New DialogCloser With {.Answer = DialogResult.Cancel}
                 Dim frm As Batch_Plot_DWG.Form1 = ShowForm1(oCloser)
@@ -69,8 +63,7 @@ Public Class ToolsTests
                 Return dt
             End Using
         Finally
-            oAcad.Kill()
-            oAcad.WaitForExit()
+            QuitStandIn(oAcad)
         End Try
     End Function
 
