@@ -75,8 +75,9 @@ Namespace Base
         End Sub
 
         Private Sub m_oTimer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles m_oTimer.Tick
-            m_oTimer.Stop()
+            ' Close is refused while another form is modal (the trial dialog): the next tick tries again.
             Close()
+            If IsDisposed Then m_oTimer.Stop()
         End Sub
 
     End Class
