@@ -285,7 +285,7 @@ Partial Public Class Form1
         ' Now, remove WhiteSpace from end of string:
         If StrRtf.Length > 0 Then
             ' Only spaces are trimmed here, not tabs or line breaks.
-            While StrRtf.Chars(StrRtf.Length - 1) = " "c
+            While StrRtf.Length > 0 AndAlso StrRtf.Chars(StrRtf.Length - 1) = " "c
                 StrRtf = StrRtf.Remove(StrRtf.Length - 1)
             End While
         End If

@@ -191,6 +191,12 @@ Partial Public Class Form1
                 Exit Sub
             End If
 
+            If IsNumeric(txtNumberCopies.Text) = False OrElse CDbl(txtNumberCopies.Text) < 1 OrElse CDbl(txtNumberCopies.Text) > Short.MaxValue Then
+                MsgBox("Please enter a number of copies from 1 to " & Short.MaxValue.ToString & " in the 'Number of Copies' box!")
+                txtNumberCopies.Focus()
+                Exit Sub
+            End If
+
             m_cBatch.iNumberCopies = CShort(txtNumberCopies.Text)
 
             If chkExport.Checked = True Then
@@ -517,7 +523,7 @@ Partial Public Class Form1
                 If m_oDBX.IsProcessRunning("acad") > 2 Then
                     MsgBox("You have multiple AutoCad sessions open!" & vbCrLf & "Please close them and try again!")
                     ResetInterface()
-                    Exit Sub
+                    GoTo RestoreInterface
                 End If
                 ToolStripStatusLabel1.Text = "Please wait. Initializing!"
                 ToolStripStatusLabel1.ForeColor = System.Drawing.Color.White
@@ -527,13 +533,13 @@ Partial Public Class Form1
                 If m_oDBX.CreateAutoCAD(m_iYearVersion, False) = False Then
                     MsgBox("Cannot connect to AutoCAD " & m_iYearVersion.ToString & "!" & vbCrLf & "Please verify that the Batch Plot DWG version matches the AutoCAD version you use. If not, download the correct version of Batch Plot DWG from our website: www.cad-tools.example")
                     ResetInterface()
-                    Exit Sub
+                    GoTo RestoreInterface
                 Else
                     If Not m_oDBX.GetObjectDBX(m_iYearVersion) Then
                         ToolStripStatusLabel1.Text = ""
                         MsgBox("Cannot connect to AutoCAD " & m_iYearVersion.ToString & "! Please re-start program!")
                         ResetInterface()
-                        Exit Sub
+                        GoTo RestoreInterface
                     End If
                 End If
             End If
@@ -545,7 +551,7 @@ Partial Public Class Form1
                     ToolStripStatusLabel1.Text = ""
                     MsgBox("Cannot connect to AutoCAD " & m_iYearVersion.ToString & "! Please re-start program!")
                     ResetInterface()
-                    Exit Sub
+                    GoTo RestoreInterface
                 End If
             End If
 
@@ -576,21 +582,21 @@ Partial Public Class Form1
                 'Connect to Excel
                 If m_cExcel.ConnectToExcel(True, True, True, True) <> 1 Then
                     MsgBox("Excel is not running! Open an Excel file and try again.")
-                    Exit Sub
+                    GoTo RestoreInterface
                 End If
 
                 'Select workbook
                 bSuccess = m_cExcel.GetWorkbookAndActiveSheet(sWorkbook)
                 If Not bSuccess Then
                     MsgBox("Excel file not found! Open the Excel file and try again.")
-                    Exit Sub
+                    GoTo RestoreInterface
                 End If
 
                 'Select sheet
                 bSuccess = m_cExcel.GetSheet(CShort(txtReplace_Text__SheetNumber.Text), "")
                 If Not bSuccess Then
                     MsgBox("Specified sheet number not found! Check the Excel file and try again.")
-                    Exit Sub
+                    GoTo RestoreInterface
                 End If
 
                 'Read source text
@@ -664,7 +670,9 @@ Partial Public Class Form1
         Me.Activate()
 
         ' The interface is restored first, then the AutoCAD variables are put back, and finally
-        ' the action tab is refreshed for the current selection.
+        ' the action tab is refreshed for the current selection. Replace Text comes here too when
+        ' it stops before its run.
+RestoreInterface:
         ResetInterface()
         EnableInterface()
 

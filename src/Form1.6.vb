@@ -160,6 +160,9 @@ Partial Public Class Form1
                                 End If
                             Else
                                 dRow.Cells("Status").Value = "Cannot open file"
+                                ' The next row of this file tries to open it again, so its handle
+                                ' never reaches the drawing opened before.
+                                sTemp = ""
                             End If
                         Else
                             If (m_oDBX.SearchReplaceByHandle(CStr(dRow.Cells("Handle").Value), CStr(dRow.Cells("New Text").Value))) Then

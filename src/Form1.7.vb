@@ -355,11 +355,13 @@ Partial Public Class Form1
             lblBarCodes_Error.Text = ""
         End If
         Dim b As Bitmap = GetBarCodeBitmap()
+        Dim oOldImage As Image = picBarCodes.Image
         If b IsNot Nothing Then
             picBarCodes.Image = b
         Else
             picBarCodes.Image = Nothing
         End If
+        If oOldImage IsNot Nothing Then oOldImage.Dispose()
     End Sub
 
 
@@ -370,8 +372,10 @@ Partial Public Class Form1
                 ' SelectedValue is converted to the writer's Format, so the combo box values must
                 ' be barcode format values.
                 Dim writer As BarcodeWriter = New BarcodeWriter() With {.Format = cboBarCodes_Type.SelectedValue}
-                Dim matrix As Bitmap = writer.Write(txtBarCodes_Text_to_encode.Text)
-                Dim result As New Bitmap(matrix)
+                Dim result As Bitmap
+                Using matrix As Bitmap = writer.Write(txtBarCodes_Text_to_encode.Text)
+                    result = New Bitmap(matrix)
+                End Using
                 lblBarCodes_Error.Text = ""
                 GetBarCodeBitmap = result
             Else

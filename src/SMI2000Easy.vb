@@ -56,9 +56,10 @@ Public NotInheritable Class SMI2000Easy
                 Dim ss As Byte()
                 ss = {87, 71, 80, 82, 79, 80, 83, 32, 67, 79, 79, 75, 73, 69}
 
-                ' The bound is the size of the type-2 record. If there is none it stays 0, and the
+                ' The bound is the size of the type-2 record, or the last place a whole signature
+                ' still fits in the file if that comes first. If there is none it stays 0, and the
                 ' loop never runs.
-                While str_dwg.Position < indBlockSpaceData
+                While str_dwg.Position < Math.Min(indBlockSpaceData, str_dwg.Length - ss.Length)
                     Dim cur_p As Byte
                     cur_p = rdb_dwg.ReadByte
 

@@ -31,8 +31,9 @@ Public Class frmDwgFileSelection
 
 
     Private Sub ListBox1_SelectedValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListBox1.SelectedValueChanged
-        ' One leading backslash is removed, so "\a.dwg" becomes "a.dwg".
-        If Mid(ListBox1.Text, 1, 1) = "\" Then
+        ' One leading backslash is removed, so "\a.dwg" becomes "a.dwg"; a network path such as
+        ' "\\server\a.dwg" is kept whole.
+        If Mid(ListBox1.Text, 1, 1) = "\" AndAlso Mid(ListBox1.Text, 2, 1) <> "\" Then
             Tag = Mid(ListBox1.Text, 2)
         Else
             Tag = ListBox1.Text
@@ -54,7 +55,7 @@ Public Class frmDwgFileSelection
         OpenFileDialog1.FileName = ""
         OpenFileDialog1.Filter = "*.dwg|*.dwg|*.dxf|*.dxf|All Files (*.*)|*.*"
         If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            If Mid(OpenFileDialog1.FileName, 1, 1) = "\" Then
+            If Mid(OpenFileDialog1.FileName, 1, 1) = "\" AndAlso Mid(OpenFileDialog1.FileName, 2, 1) <> "\" Then
                 Tag = Mid(OpenFileDialog1.FileName, 2)
             Else
                 Tag = OpenFileDialog1.FileName

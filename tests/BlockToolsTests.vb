@@ -171,6 +171,17 @@ Public Class BlockToolsTests
     End Sub
 
     <Fact>
+    Public Sub ReplaceBlocks_TheSourcePickerKeepsANetworkPathWhole()
+        Dim dt As New DataTable
+        dt.Columns.Add("Path and File Name")
+        dt.Rows.Add("\\server\blocks\library.dwg")
+        Using frm As New Batch_Plot_DWG.frmDwgFileSelection(dt)
+            frm.ListBox1.SelectedIndex = 0
+            Assert.Equal("\\server\blocks\library.dwg", frm.Tag)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ArrangeBlocks_StacksTheActiveSpacesReferencesByNameUnderTheirExtents()
         Dim sPlan As String = WriteDxf(NewFolder(), "plan.dxf", BOX & RING,
                                        "0 INSERT 8 0 2 B 10 10 20 10 0 INSERT 8 0 2 A 10 0 20 0 0 INSERT 8 0 2 A 10 5 20 5 0 INSERT 67 1 8 0 2 A 10 7 20 7")

@@ -62,13 +62,14 @@ Public Class Form1BaseTests
         Using oCloser As New DialogCloser With {.Answer = DialogResult.Cancel}
             Dim frm As Batch_Plot_DWG.Form1 = ShowForm1(oCloser)
             Dim sRtf As String = "{\rtf1 \trowd \cellx100\cellx200 \intbl a.dwg\cell \intbl b\\c.dwg\cell \row " & _
-                                 "\trowd \cellx100 \intbl \b d.dwg\cell \row }"
+                                 "\trowd \cellx100\cellx200 \intbl \b d.dwg\cell \intbl   \cell \row }"
             Dim dt As DataTable = CType(CallPrivate(frm, "GetTableFromRtfString", sRtf), DataTable)
             Assert.Equal(2, dt.Columns.Count)
             Assert.Equal(2, dt.Rows.Count)
             Assert.Equal("a.dwg", dt.Rows(0)(0).ToString)
             Assert.Equal("b\c.dwg", dt.Rows(0)(1).ToString)
             Assert.Equal("d.dwg", dt.Rows(1)(0).ToString)
+            Assert.Equal("", dt.Rows(1)(1).ToString)
 
             frm.UserDGV_DragDrop.DataGridView1.Rows.Clear()
             Clipboard.SetText("x1.dwg" & vbCrLf & vbCrLf & "  x2.dwg  " & vbCrLf)
@@ -111,6 +112,23 @@ Public Class Form1BaseTests
             Assert.True(frm.radUseThisName.Checked)
             frm.Close()
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub Read2000B_StopsAtTheEndOfADrawingShorterThanItsSectionRecordSays()
+        Dim sFile As String = Path.Combine(NewFolder(), "short.dwg")
+        Using oWriter As New BinaryWriter(File.Create(sFile))
+            oWriter.Write("AC1015".ToCharArray)
+            oWriter.Write(New Byte(6) {})
+            oWriter.Write(40)
+            oWriter.Write(New Byte(3) {})
+            oWriter.Write(1)
+            oWriter.Write(CByte(2))
+            oWriter.Write(100000)
+            oWriter.Write(0)
+            oWriter.Write(New Byte(99) {})
+        End Using
+        Batch_Plot_DWG.SMI2000Easy.read2000B(sFile)
     End Sub
 
 End Class

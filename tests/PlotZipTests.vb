@@ -122,6 +122,11 @@ Public Class PlotZipTests
                 frm.btnStartBatch.PerformClick()
                 Assert.Equal({"Plotted: none. Skipped: Model.", "Plotted: none. Skipped: Model."}, Statuses(frm))
                 Assert.Empty(TakeRecords(PLOTTER, sWide))
+
+                oCloser.Texts.Clear()
+                frm.txtNumberCopies.Text = "many"
+                frm.btnStartBatch.PerformClick()
+                Assert.Equal({"Please enter a number of copies from 1 to 32767 in the 'Number of Copies' box!"}, oCloser.Texts)
                 frm.Close()
             End Using
         Finally

@@ -37,7 +37,7 @@ Public Class ReplaceTextTests
                                                           r("Old Text").ToString & "|" & r("New Text").ToString & "|" & r("Layer Name").ToString).ToArray
     End Function
 
-    Private Shared Sub Run(ByVal oTest As Action(Of Batch_Plot_DWG.Form1, String))
+    Private Shared Sub Run(ByVal oTest As Action(Of Batch_Plot_DWG.Form1, String), ByVal ParamArray sMessages() As String)
         Dim sFolder As String = NewFolder()
         Dim oAcad As Process = StartStandIn("stubs/AutoCAD/acad", "acad")
         Try
@@ -45,7 +45,7 @@ Public Class ReplaceTextTests
                 Dim frm As Batch_Plot_DWG.Form1 = ShowForm1(oCloser)
                 oCloser.Texts.Clear()
                 oTest(frm, sFolder)
-                Assert.Empty(oCloser.Texts)
+                Assert.Equal(sMessages, oCloser.Texts)
                 frm.Close()
             End Using
         Finally
@@ -112,6 +112,36 @@ Public Class ReplaceTextTests
                 Assert.Equal({"bad.dwg|Cannot open file.|||", "none.dwg|File not found.|||", "a.dxf|Text found|t2|X|NOTES",
                               "a.dxf|Text found|t3|X|NOTES", "a.dxf|Text found|t4|X|TB", "a.dxf|Text found|t5|X|PS"}, Rows(dt))
             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ReplaceText_ApplyingLeavesTheRowsOfAFileThatNoLongerOpensOutOfTheDrawingOpenedBefore()
+        Run(Sub(frm, sFolder)
+                Dim sA As String = MakeDrawing(Path.Combine(sFolder, "a.dxf"), "t", "FLOOR", "x", "y", "p")
+                Dim sB As String = MakeDrawing(Path.Combine(sFolder, "b.dxf"), "t", "x", "FLOOR", "FLOOR", "p")
+                frm.txtFindText.Text = "FLOOR"
+                frm.txtReplaceText.Text = "LEVEL"
+                Dim dt As DataTable = StartBatch(frm, sA, sB)
+                File.WriteAllText(sB, "AC1015" & vbLf & "binary")
+                frm.radReplace_Text__Replace.Checked = True
+                StartBatch(frm, sA, sB)
+                Assert.Equal({"Replaced", "Cannot open file", "Cannot open file"}, dt.Rows.Cast(Of DataRow).Select(Function(r) r("Status").ToString))
+                Assert.Equal({"t", "LEVEL", "x", "y", "p"}, Texts(sA))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ReplaceText_PairsFromAWorkbookThatIsntOpenStopWithTheFormAndAutoCADsVariablesBack()
+        Run(Sub(frm, sFolder)
+                frm.radReplace_Text__Multiple_Pairs.Checked = True
+                frm.txtReplace_Text__Select_Source_ExcelFile.Text = Path.Combine(sFolder, "pairs.xlsx")
+                frm.txtReplace_Text__FindTextColumn.Text = "B"
+                frm.txtReplace_Text__ReplaceTextColumn.Text = "C"
+                StartBatch(frm, MakeDrawing(Path.Combine(sFolder, "a.dxf"), "t", "FLOOR", "x", "y", "p"))
+                Assert.True(frm.btnStartBatch.Enabled)
+                Assert.Equal(Cursors.Default, frm.Cursor)
+                Assert.Equal(1, Batch(frm).AcadFileDiaVar)
+            End Sub, "Excel is not running! Open an Excel file and try again.")
     End Sub
 
     <Fact>

@@ -87,10 +87,14 @@ Public Module TestUtil
         oProcess.WaitForExit()
     End Sub
 
+    ''' <summary>The form's batch object.</summary>
+    Public Function Batch(ByVal frm As Batch_Plot_DWG.Form1) As Batch_Plot_DWG.clsBatch
+        Return CType(frm.GetType.GetProperty("m_cBatch", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(frm), Batch_Plot_DWG.clsBatch)
+    End Function
+
     ''' <summary>The Status of each drawing of the batch's file list.</summary>
     Public Function Statuses(ByVal frm As Batch_Plot_DWG.Form1) As String()
-        Dim cBatch As Batch_Plot_DWG.clsBatch = CType(frm.GetType.GetProperty("m_cBatch", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(frm), Batch_Plot_DWG.clsBatch)
-        Return cBatch.dtFiles.Rows.Cast(Of DataRow).Select(Function(r) r("Status").ToString).ToArray
+        Return Batch(frm).dtFiles.Rows.Cast(Of DataRow).Select(Function(r) r("Status").ToString).ToArray
     End Function
 
 End Module
