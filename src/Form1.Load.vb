@@ -172,19 +172,19 @@ Partial Public Class Form1
 
 
             '=============================================
-            Dim mblCol_2Nd As DataGridViewLinkColumn = New DataGridViewLinkColumn
+            Dim lnkColDragDrop As DataGridViewLinkColumn = New DataGridViewLinkColumn
             ' Binds to the "Path and File Name" field of the grid's data source.
-            mblCol_2Nd.DataPropertyName = "Path and File Name"
-            mblCol_2Nd.Name = "Path and File Name"
-            mblCol_2Nd.HeaderText = "Path and File Name"
-            mblCol_2Nd.SortMode = DataGridViewColumnSortMode.Automatic
-            mblCol_2Nd.AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
+            lnkColDragDrop.DataPropertyName = "Path and File Name"
+            lnkColDragDrop.Name = "Path and File Name"
+            lnkColDragDrop.HeaderText = "Path and File Name"
+            lnkColDragDrop.SortMode = DataGridViewColumnSortMode.Automatic
+            lnkColDragDrop.AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
 
-            UserDGV_DragDrop.DataGridView1.Columns.Add(mblCol_2Nd)
+            UserDGV_DragDrop.DataGridView1.Columns.Add(lnkColDragDrop)
             ' Turned off so that binding a data source does not generate a second column beside
             ' the "Path and File Name" link column.
             UserDGV_DragDrop.DataGridView1.AutoGenerateColumns = False
-            mblCol_2Nd.Width = 780
+            lnkColDragDrop.Width = 780
 
             UserDGV_DragDrop.DataGridView1.DefaultCellStyle = dgtCellStyle
             UserDGV_DragDrop.DataGridView1.AllowDrop = True
@@ -192,14 +192,14 @@ Partial Public Class Form1
             UserDGV_DragDrop.DataGridView1.SelectionMode = DataGridViewSelectionMode.FullRowSelect
 
             '=============================================
-            Dim mblCol_4Th As DataGridViewLinkColumn = New DataGridViewLinkColumn
-            mblCol_4Th.DataPropertyName = "Path and File Name"
-            mblCol_4Th.Name = "Path and File Name"
-            mblCol_4Th.HeaderText = "Path and File Name"
-            mblCol_4Th.SortMode = DataGridViewColumnSortMode.Automatic
-            mblCol_4Th.AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
+            Dim lnkColSearchFolders As DataGridViewLinkColumn = New DataGridViewLinkColumn
+            lnkColSearchFolders.DataPropertyName = "Path and File Name"
+            lnkColSearchFolders.Name = "Path and File Name"
+            lnkColSearchFolders.HeaderText = "Path and File Name"
+            lnkColSearchFolders.SortMode = DataGridViewColumnSortMode.Automatic
+            lnkColSearchFolders.AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
 
-            Me.UserDGV1_SearchFolders.DataGridView1.Columns.Add(mblCol_4Th)
+            Me.UserDGV1_SearchFolders.DataGridView1.Columns.Add(lnkColSearchFolders)
             Me.UserDGV1_SearchFolders.DataGridView1.AutoGenerateColumns = False
 
             Me.UserDGV1_SearchFolders.DataGridView1.AllowUserToAddRows = False
@@ -208,7 +208,7 @@ Partial Public Class Form1
 
             Me.UserDGV1_SearchFolders.DataGridView1.DefaultCellStyle = dgtCellStyle
             Me.UserDGV1_SearchFolders.DataGridView1.SelectionMode = DataGridViewSelectionMode.FullRowSelect
-            mblCol_4Th.Width = 780
+            lnkColSearchFolders.Width = 780
 
             UserDGV1_SearchFolders.GroupBox1.Text = "Drawings found in the specified folder(s):"
 
@@ -357,20 +357,20 @@ ReCheck_AutoCAD_Open:
         lstCTB_PlotStyleTable.Text = ""
         lstSTB_PlotStyleTable.Text = ""
 
-        Dim arrPlotTypes As Object() = m_cBatch.GetPlotStyleTable
+        Dim arrPlotStyleTables As Object() = m_cBatch.GetPlotStyleTable
         lstCTB_PlotStyleTable.Items.Clear()
         lstSTB_PlotStyleTable.Items.Clear()
 
-        If IsArray(arrPlotTypes) Then
-            For iRow As Integer = LBound(arrPlotTypes) To UBound(arrPlotTypes)
+        If IsArray(arrPlotStyleTables) Then
+            For iRow As Integer = LBound(arrPlotStyleTables) To UBound(arrPlotStyleTables)
                 ' Names ending in "ctb" in any letter case go to the CTB list, and every other
                 ' name goes to the STB list.
-                If arrPlotTypes(iRow).ToString.ToLower.EndsWith("ctb") Then
-                    lstCTB_PlotStyleTable.Items.Add(arrPlotTypes(iRow).ToString)
-                    If strCTB = arrPlotTypes(iRow).ToString Then lstCTB_PlotStyleTable.Text = strCTB
+                If arrPlotStyleTables(iRow).ToString.ToLower.EndsWith("ctb") Then
+                    lstCTB_PlotStyleTable.Items.Add(arrPlotStyleTables(iRow).ToString)
+                    If strCTB = arrPlotStyleTables(iRow).ToString Then lstCTB_PlotStyleTable.Text = strCTB
                 Else
-                    lstSTB_PlotStyleTable.Items.Add(arrPlotTypes(iRow).ToString)
-                    If strSTB = arrPlotTypes(iRow).ToString Then lstSTB_PlotStyleTable.Text = strSTB
+                    lstSTB_PlotStyleTable.Items.Add(arrPlotStyleTables(iRow).ToString)
+                    If strSTB = arrPlotStyleTables(iRow).ToString Then lstSTB_PlotStyleTable.Text = strSTB
                 End If
             Next
         End If
@@ -430,14 +430,14 @@ ReCheck_AutoCAD_Open:
     Private Sub lstPlotArea_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles lstPlotArea.SelectedIndexChanged
         ' The length check keeps a cleared list from pushing -1 into m_cBatch.iPlotArea, so the
         ' previous plot area stays in effect.
-        If Len(lstPlotArea.Text) > 0 Then m_cBatch.iPlotArea = ConvertPlotAreaToListIndex(lstPlotArea.Text)
+        If Len(lstPlotArea.Text) > 0 Then m_cBatch.iPlotArea = ConvertPlotAreaToPlotType(lstPlotArea.Text)
     End Sub
     ''' <summary>
-    ''' Despite the name, the results are AutoCAD plot type values, not list positions. "Layout" is
-    ''' the fourth list entry but returns 5, and nothing returns 3. Any unrecognised text returns
-    ''' -1. The argument is only read.
+    ''' The results are AutoCAD plot type values, not list positions. "Layout" is the fourth list
+    ''' entry but returns 5, and nothing returns 3. Any unrecognised text returns -1. The argument
+    ''' is only read.
     ''' </summary>
-    Private Function ConvertPlotAreaToListIndex(ByRef sPlotArea As String) As Integer
+    Private Function ConvertPlotAreaToPlotType(ByRef sPlotArea As String) As Integer
 
         Select Case sPlotArea
             Case "Display" : Return 0
@@ -460,37 +460,37 @@ ReCheck_AutoCAD_Open:
 
         Application.DoEvents()
 
-        Dim arrPlotTypes As Object() = m_cBatch.GetPlotDevices
+        Dim arrPlotDevices As Object() = m_cBatch.GetPlotDevices
 
         ' A non-array result is taken to mean AutoCAD is busy or waiting for input. The exception
         ' reaches the Catch in Form1_Load.
-        If IsArray(arrPlotTypes) = False Then
+        If IsArray(arrPlotDevices) = False Then
             ToolStripStatusLabel1.Text = ""
             Throw New System.Exception("AutoCAD is not responding! Please verify if AutoCAD is waiting for a user input, and then try again.")
         End If
 
         ' Five export formats are appended after the real devices. For example, 10 devices with
         ' UBound 9 end with UBound 14.
-        ReDim Preserve arrPlotTypes(UBound(arrPlotTypes) + 1)
-        arrPlotTypes(UBound(arrPlotTypes)) = "DWG To BMP"
+        ReDim Preserve arrPlotDevices(UBound(arrPlotDevices) + 1)
+        arrPlotDevices(UBound(arrPlotDevices)) = "DWG To BMP"
 
-        ReDim Preserve arrPlotTypes(UBound(arrPlotTypes) + 1)
-        arrPlotTypes(UBound(arrPlotTypes)) = "DWG To DXF"
+        ReDim Preserve arrPlotDevices(UBound(arrPlotDevices) + 1)
+        arrPlotDevices(UBound(arrPlotDevices)) = "DWG To DXF"
 
-        ReDim Preserve arrPlotTypes(UBound(arrPlotTypes) + 1)
-        arrPlotTypes(UBound(arrPlotTypes)) = "DWG To EPS"
+        ReDim Preserve arrPlotDevices(UBound(arrPlotDevices) + 1)
+        arrPlotDevices(UBound(arrPlotDevices)) = "DWG To EPS"
 
-        ReDim Preserve arrPlotTypes(UBound(arrPlotTypes) + 1)
-        arrPlotTypes(UBound(arrPlotTypes)) = "DWG To SAT"
+        ReDim Preserve arrPlotDevices(UBound(arrPlotDevices) + 1)
+        arrPlotDevices(UBound(arrPlotDevices)) = "DWG To SAT"
 
-        ReDim Preserve arrPlotTypes(UBound(arrPlotTypes) + 1)
-        arrPlotTypes(UBound(arrPlotTypes)) = "DWG To WMF"
+        ReDim Preserve arrPlotDevices(UBound(arrPlotDevices) + 1)
+        arrPlotDevices(UBound(arrPlotDevices)) = "DWG To WMF"
 
         lstPlotDevices.Items.Clear()
 
-        For iRow As Integer = LBound(arrPlotTypes) To UBound(arrPlotTypes)
+        For iRow As Integer = LBound(arrPlotDevices) To UBound(arrPlotDevices)
 
-            lstPlotDevices.Items.Add(arrPlotTypes(iRow))
+            lstPlotDevices.Items.Add(arrPlotDevices(iRow))
         Next
 
         ' Sorting mixes the appended "DWG To ..." entries in with the real devices alphabetically.
