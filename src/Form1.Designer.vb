@@ -38,8 +38,8 @@ Partial Class Form1
         Me.btnSearchFolders_ExportToExcel = New System.Windows.Forms.Button
         Me.txtSelectFolderSearchFoldersTab = New System.Windows.Forms.TextBox
         Me.Label1 = New System.Windows.Forms.Label
-        Me.btnSearchFolde_SelectFiles = New System.Windows.Forms.Button
-        Me.btnSearchFolde_SelectFolder = New System.Windows.Forms.Button
+        Me.btnSearchFolders_SelectFiles = New System.Windows.Forms.Button
+        Me.btnSearchFolders_SelectFolder = New System.Windows.Forms.Button
         Me.chkUseSubFolders = New System.Windows.Forms.CheckBox
         Me.UserDGV1_SearchFolders = New Base.UserDGV
         Me.TabPage4 = New System.Windows.Forms.TabPage
@@ -649,8 +649,8 @@ Partial Class Form1
         Me.TabPage3.Controls.Add(Me.btnSearchFolders_ExportToExcel)
         Me.TabPage3.Controls.Add(Me.txtSelectFolderSearchFoldersTab)
         Me.TabPage3.Controls.Add(Me.Label1)
-        Me.TabPage3.Controls.Add(Me.btnSearchFolde_SelectFiles)
-        Me.TabPage3.Controls.Add(Me.btnSearchFolde_SelectFolder)
+        Me.TabPage3.Controls.Add(Me.btnSearchFolders_SelectFiles)
+        Me.TabPage3.Controls.Add(Me.btnSearchFolders_SelectFolder)
         Me.TabPage3.Controls.Add(Me.chkUseSubFolders)
         Me.TabPage3.Controls.Add(Me.UserDGV1_SearchFolders)
         Me.TabPage3.Location = New System.Drawing.Point(4, 22)
@@ -691,23 +691,23 @@ Partial Class Form1
         Me.Label1.TabIndex = 49
         Me.Label1.Text = "or"
         '
-        'btnSearchFolde_SelectFiles
+        'btnSearchFolders_SelectFiles
         '
-        Me.btnSearchFolde_SelectFiles.Location = New System.Drawing.Point(11, 10)
-        Me.btnSearchFolde_SelectFiles.Name = "btnSearchFolde_SelectFiles"
-        Me.btnSearchFolde_SelectFiles.Size = New System.Drawing.Size(92, 23)
-        Me.btnSearchFolde_SelectFiles.TabIndex = 47
-        Me.btnSearchFolde_SelectFiles.Text = "Select files"
-        Me.btnSearchFolde_SelectFiles.UseVisualStyleBackColor = True
+        Me.btnSearchFolders_SelectFiles.Location = New System.Drawing.Point(11, 10)
+        Me.btnSearchFolders_SelectFiles.Name = "btnSearchFolders_SelectFiles"
+        Me.btnSearchFolders_SelectFiles.Size = New System.Drawing.Size(92, 23)
+        Me.btnSearchFolders_SelectFiles.TabIndex = 47
+        Me.btnSearchFolders_SelectFiles.Text = "Select files"
+        Me.btnSearchFolders_SelectFiles.UseVisualStyleBackColor = True
         '
-        'btnSearchFolde_SelectFolder
+        'btnSearchFolders_SelectFolder
         '
-        Me.btnSearchFolde_SelectFolder.Location = New System.Drawing.Point(131, 10)
-        Me.btnSearchFolde_SelectFolder.Name = "btnSearchFolde_SelectFolder"
-        Me.btnSearchFolde_SelectFolder.Size = New System.Drawing.Size(92, 23)
-        Me.btnSearchFolde_SelectFolder.TabIndex = 48
-        Me.btnSearchFolde_SelectFolder.Text = "Select folder"
-        Me.btnSearchFolde_SelectFolder.UseVisualStyleBackColor = True
+        Me.btnSearchFolders_SelectFolder.Location = New System.Drawing.Point(131, 10)
+        Me.btnSearchFolders_SelectFolder.Name = "btnSearchFolders_SelectFolder"
+        Me.btnSearchFolders_SelectFolder.Size = New System.Drawing.Size(92, 23)
+        Me.btnSearchFolders_SelectFolder.TabIndex = 48
+        Me.btnSearchFolders_SelectFolder.Text = "Select folder"
+        Me.btnSearchFolders_SelectFolder.UseVisualStyleBackColor = True
         '
         'chkUseSubFolders
         '

@@ -92,11 +92,11 @@ Partial Public Class Form1
                                       "Export list to Excel for future use (Left click to export with Hyperlinks, Right click to export without).", _
                                       "", True, ToolTipCustom.ToolTipLocation.Next)
 
-            ToolTipCustom1.SetToolTip(btnSearchFolde_SelectFolder, _
+            ToolTipCustom1.SetToolTip(btnSearchFolders_SelectFolder, _
                                       "Search for drawings in the selected folder(s). You can click Select Folder button again to add other files to the list.", _
                                       "", True, ToolTipCustom.ToolTipLocation.Next)
 
-            ToolTipCustom1.SetToolTip(btnSearchFolde_SelectFiles, _
+            ToolTipCustom1.SetToolTip(btnSearchFolders_SelectFiles, _
                                       "Select one or more files. Use Ctrl or Shift keys for multiple selections.", _
                                       "", True, ToolTipCustom.ToolTipLocation.Next)
 

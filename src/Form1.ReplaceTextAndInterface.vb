@@ -376,7 +376,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub btnSelectFolderSearchFoldersTab_Click(sender As Object, e As EventArgs) Handles btnSearchFolde_SelectFolder.Click
+    Private Sub btnSelectFolderSearchFoldersTab_Click(sender As Object, e As EventArgs) Handles btnSearchFolders_SelectFolder.Click
         Me.DisableInterface()
         Me.btnExit.Enabled = True
         Me.btnExit.Text = "Cancel"
@@ -420,7 +420,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub btnSearchFolde_SelectFiles_Click(sender As Object, e As EventArgs) Handles btnSearchFolde_SelectFiles.Click
+    Private Sub btnSearchFolders_SelectFiles_Click(sender As Object, e As EventArgs) Handles btnSearchFolders_SelectFiles.Click
 
         OpenFileDialog1.Title = "Select one or more files. Use Ctrl or Shift keys for multiple selections."
         OpenFileDialog1.Filter = "*.dwg|*.dwg|*.dxf|*.dxf|*.*|*.*"

@@ -24,8 +24,8 @@ Partial Class Form1
     Friend WithEvents btnSearchFolders_ExportToExcel As System.Windows.Forms.Button
     Friend WithEvents txtSelectFolderSearchFoldersTab As System.Windows.Forms.TextBox
     Friend WithEvents Label1 As System.Windows.Forms.Label
-    Friend WithEvents btnSearchFolde_SelectFiles As System.Windows.Forms.Button
-    Friend WithEvents btnSearchFolde_SelectFolder As System.Windows.Forms.Button
+    Friend WithEvents btnSearchFolders_SelectFiles As System.Windows.Forms.Button
+    Friend WithEvents btnSearchFolders_SelectFolder As System.Windows.Forms.Button
     Friend WithEvents chkUseSubFolders As System.Windows.Forms.CheckBox
     Friend WithEvents UserDGV1_SearchFolders As Base.UserDGV
     Friend WithEvents chkCloseAllFiles As System.Windows.Forms.CheckBox
