@@ -19,7 +19,6 @@ Partial Public Class Form1
         End If
 
         Dim drFile As DataRow
-        Dim bBatchResult As Boolean
         Dim iRetCode As Integer
         Me.Activate()
         'Check if connection to AutoCAD is possible.
@@ -38,7 +37,7 @@ Partial Public Class Form1
             End If
         End If
         'Command 'Select Current Drawing'
-        bBatchResult = m_cBatch.SetOrAddActiveDoc()
+        m_cBatch.SetOrAddActiveDoc()
 
         'Clear the results grid unless Replace Text is about to apply previewed results
         If tabAction.SelectedTab.Text <> "Replace Text" OrElse radReplace_Text__Preview.Checked = True Then
@@ -108,7 +107,6 @@ Partial Public Class Form1
             End If
 
             '*********** LOAD LIST FROM EXCEL ************************************************************
-            dtbl = Nothing
             ' A Nothing result means there is nothing to run; ReadCellsFromExcelFile is expected
             ' to have reported the reason.
             dtbl = ReadCellsFromExcelFile()
@@ -555,20 +553,19 @@ Partial Public Class Form1
                 End If
             End If
 
-            Dim ar() As String
-            Dim ar2() As String
+            Dim sFindTexts() As String
+            Dim sReplaceTexts() As String
             ' Index 0 of both arrays stays empty; a single pair is stored at index 1.
-            ReDim ar(0)
-            ReDim ar2(0)
+            ReDim sFindTexts(0)
+            ReDim sReplaceTexts(0)
 
             If radReplace_Text__1Pair.Checked = True Then
-                ReDim ar(1)
-                ReDim ar2(1)
-                ar(1) = txtFindText.Text
-                ar2(1) = txtReplaceText.Text
+                ReDim sFindTexts(1)
+                ReDim sReplaceTexts(1)
+                sFindTexts(1) = txtFindText.Text
+                sReplaceTexts(1) = txtReplaceText.Text
             Else
                 Dim sWorkbook As String
-                Dim bSuccess As Boolean
 
                 'READ ALL TEXT PAIRS FROM EXCEL FILE
 
@@ -586,37 +583,35 @@ Partial Public Class Form1
                 End If
 
                 'Select workbook
-                bSuccess = m_cExcel.GetWorkbookAndActiveSheet(sWorkbook)
-                If Not bSuccess Then
+                If Not m_cExcel.GetWorkbookAndActiveSheet(sWorkbook) Then
                     MsgBox("Excel file not found! Open the Excel file and try again.")
                     GoTo RestoreInterface
                 End If
 
                 'Select sheet
-                bSuccess = m_cExcel.GetSheet(CShort(txtReplace_Text__SheetNumber.Text), "")
-                If Not bSuccess Then
+                If Not m_cExcel.GetSheet(CShort(txtReplace_Text__SheetNumber.Text), "") Then
                     MsgBox("Specified sheet number not found! Check the Excel file and try again.")
                     GoTo RestoreInterface
                 End If
 
                 'Read source text
-                m_cExcel.ReadColumn((txtReplace_Text__FindTextColumn.Text), ar, CShort(txtReplace_Text__StartAtRow.Text), 0)
+                m_cExcel.ReadColumn(txtReplace_Text__FindTextColumn.Text, sFindTexts, CShort(txtReplace_Text__StartAtRow.Text), 0)
 
                 'Read destination text
-                m_cExcel.ReadColumn((txtReplace_Text__ReplaceTextColumn.Text), ar2, CShort(txtReplace_Text__StartAtRow.Text), 0)
+                m_cExcel.ReadColumn(txtReplace_Text__ReplaceTextColumn.Text, sReplaceTexts, CShort(txtReplace_Text__StartAtRow.Text), 0)
                 ' Takes focus back from Excel after the columns are read.
                 Me.Activate()
             End If
 
             If radReplace_Text__Preview.Checked = True Then
-                StartBatch_ReplaceText(ar, ar2)
+                StartBatch_ReplaceText(sFindTexts, sReplaceTexts)
 
             Else
                 ' Applying tries the previewed grid first; only when that returns False are the
                 ' pairs run again over the whole file list. Afterwards the option returns to
                 ' Preview so the next click previews again.
                 If Not StartBatch_ReplaceText_ProcessFilesFromGrid() Then
-                    StartBatch_ReplaceText(ar, ar2)
+                    StartBatch_ReplaceText(sFindTexts, sReplaceTexts)
                 End If
 
                 radReplace_Text__Preview.Checked = True
