@@ -16,7 +16,7 @@ Partial Public Class Form1
     ''' Replace option is checked; otherwise the pass is a preview. The two arrays hold the find and
     ''' replace pairs.
     ''' </summary>
-    Public Function StartBatch_ReplaceText(ByRef sLookupDataFromExcel As String(), sReplaceDataFromExcel As String()) As Boolean
+    Public Function StartBatch_ReplaceText(ByRef sFindTexts As String(), sReplaceTexts As String()) As Boolean
         Dim nErrNum As Long
         Dim bAddListofModelSpaceBlocks As Boolean = False
 
@@ -79,15 +79,13 @@ Partial Public Class Form1
                 Not (m_cBatch.dtFiles.Rows(i).Item("Status").ToString = "Cannot open file.")) Then
                 'start processing a file
                 Dim iMatches As Long
-                ' CBool of a CheckState gives True for both Checked (1) and Indeterminate (2), and
-                ' False only for Unchecked (0).
                 If m_oDBX.SearchReplaceText(dtResults,
                                 iMatches, 'return number of matches for this file
                                 nErrNum,
-                                sLookupDataFromExcel,
-                                sReplaceDataFromExcel,
-                                CBool(chkCaseSensitive.CheckState),
-                                (chkWholeWord.Checked),
+                                sFindTexts,
+                                sReplaceTexts,
+                                chkCaseSensitive.Checked,
+                                chkWholeWord.Checked,
                                 chkTextModelSpace.Checked,
                                 chkTextPaperSpace.Checked,
                                 chkTextBlockDefinitions.Checked,
@@ -101,13 +99,12 @@ Partial Public Class Form1
                         m_oDBX.Save()
                     End If
                 Else
-                    Dim oRow As DataRowCollection = dtResults.Rows
                     ' The values are positional, so they must follow the column order of dtFiles.
                     ' Adding or reordering a column there shifts every value.
-                    oRow.Add(New Object() {m_cBatch.dtFiles.Rows(i).Item("Path and File Name").ToString,
-                                           "No text match",
-                                           Now,
-                                           False, "", "", "", 0})
+                    dtResults.Rows.Add(New Object() {m_cBatch.dtFiles.Rows(i).Item("Path and File Name").ToString,
+                                                     "No text match",
+                                                     Now,
+                                                     False, "", "", "", 0})
 
                 End If
             End If
@@ -127,7 +124,7 @@ Partial Public Class Form1
     Private Function StartBatch_ReplaceText_ProcessFilesFromGrid() As Boolean
         If (Me.UserDGV1_BatchResults.DataGridView1.Columns.Contains("Sel.") = True) Then
 
-            Dim sTemp As String = ""
+            Dim sOpenedFile As String = ""
             Me.ToolStripStatusLabel1.Text = "Please wait. Searching!"
             Me.ToolStripStatusLabel1.ForeColor = Color.White
             Me.ToolStripStatusLabel1.BackColor = Color.Red
@@ -150,8 +147,8 @@ Partial Public Class Form1
                         ' A file is reopened only when the path differs from the previous row.
                         ' Rows for the same file therefore need to be next to each other, or the
                         ' file is opened again for each group.
-                        If sTemp <> CStr(dRow.Cells("Path and File Name").Value) Then
-                            sTemp = CStr(dRow.Cells("Path and File Name").Value)
+                        If sOpenedFile <> CStr(dRow.Cells("Path and File Name").Value) Then
+                            sOpenedFile = CStr(dRow.Cells("Path and File Name").Value)
                             If m_oDBX.OpenDoc(CStr(dRow.Cells("Path and File Name").Value)) Then
                                 If (m_oDBX.SearchReplaceByHandle(CStr(dRow.Cells("Handle").Value), CStr(dRow.Cells("New Text").Value))) Then
                                     dRow.Cells("Status").Value = "Replaced"
@@ -162,7 +159,7 @@ Partial Public Class Form1
                                 dRow.Cells("Status").Value = "Cannot open file"
                                 ' The next row of this file tries to open it again, so its handle
                                 ' never reaches the drawing opened before.
-                                sTemp = ""
+                                sOpenedFile = ""
                             End If
                         Else
                             If (m_oDBX.SearchReplaceByHandle(CStr(dRow.Cells("Handle").Value), CStr(dRow.Cells("New Text").Value))) Then
@@ -248,10 +245,10 @@ Partial Public Class Form1
                     dtTemp.Columns.Add("User_Code")
                     dtTemp.Columns.Add("Internal_Code")
                     ' The second column is the value the combo box hands on through ValueMember.
-                    dtTemp.Rows.Add("Code 39", 4)
-                    dtTemp.Rows.Add("Code 128", 16)
-                    dtTemp.Rows.Add("PDF 417", 1024)
-                    dtTemp.Rows.Add("QR code", 2048)
+                    dtTemp.Rows.Add("Code 39", CInt(ZXing.BarcodeFormat.CODE_39))
+                    dtTemp.Rows.Add("Code 128", CInt(ZXing.BarcodeFormat.CODE_128))
+                    dtTemp.Rows.Add("PDF 417", CInt(ZXing.BarcodeFormat.PDF_417))
+                    dtTemp.Rows.Add("QR code", CInt(ZXing.BarcodeFormat.QR_CODE))
                     Me.cboBarCodes_Type.DisplayMember = "User_Code"
                     Me.cboBarCodes_Type.ValueMember = "Internal_Code"
                     ' Setting DataSource replaces the current text, so it is saved first and put
@@ -343,13 +340,13 @@ Partial Public Class Form1
         End If
         Dim sWorkbookNames() As Object
         sWorkbookNames = m_cExcel.GetAllWorkbooks
-        Dim frmExcelFileSelection As New frmExcelFileSelection(sWorkbookNames)
-        Call frmExcelFileSelection.ShowDialog()
+        Dim objfrmOpenFiles As New frmExcelFileSelection(sWorkbookNames)
+        Call objfrmOpenFiles.ShowDialog()
         ' A Tag of Nothing means no workbook was chosen, so the text box keeps its value.
-        If (Not (frmExcelFileSelection.Tag Is Nothing)) Then
-            Me.txtReadDataFromExcelFile.Text = frmExcelFileSelection.Tag.ToString
+        If (Not (objfrmOpenFiles.Tag Is Nothing)) Then
+            Me.txtReadDataFromExcelFile.Text = objfrmOpenFiles.Tag.ToString
         End If
-        frmExcelFileSelection.Dispose()
+        objfrmOpenFiles.Dispose()
         Me.Activate()
     End Sub
 
@@ -487,7 +484,6 @@ Partial Public Class Form1
                 ' In .NET a pattern with a three-letter extension also matches longer extensions,
                 ' so "*.dwg" also finds a name ending in ".dwgx".
                 files = System.IO.Directory.GetFiles(sPath, sPattern)
-                fi = Nothing
                 For Each sFileName In files
                     fi = New FileInfoEx(sFileName)
                     fTemp = fi.FileInfo
