@@ -199,8 +199,7 @@ Partial Public Class Form1
 #Region "Replace Blocks METHOD"
 
     Private Sub btnReplaceBlocks_SourceDrawing_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReplaceBlocks_SourceDrawing.Click
-        Dim allOpenDrawingsInAutoCAD As DataTable
-        allOpenDrawingsInAutoCAD = Nothing
+        Dim allOpenDrawingsInAutoCAD As DataTable = Nothing
         ' With no batch object the picker gets Nothing and shows an empty list.
         If m_cBatch IsNot Nothing Then allOpenDrawingsInAutoCAD = m_cBatch.GetAllOpenDocumentFullNames
         Dim frmdwgfile As frmDwgFileSelection

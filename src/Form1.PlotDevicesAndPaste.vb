@@ -108,7 +108,7 @@ Partial Public Class Form1
         ' RTF is tried first because spreadsheet RTF keeps the cell boundaries, while plain text
         ' runs cells together.
         If Clipboard.ContainsText(TextDataFormat.Rtf) Then
-            Dim dtFromClipboard As DataTable = GetTableFromRtfString(Clipboard.GetText(TextDataFormat.Rtf).ToString)
+            Dim dtFromClipboard As DataTable = GetTableFromRtfString(Clipboard.GetText(TextDataFormat.Rtf))
             For Each DRow In dtFromClipboard.Rows
                 For Each DCol In dtFromClipboard.Columns
                     If DRow(DCol.ColumnName).ToString.Trim <> "" Then
@@ -119,12 +119,11 @@ Partial Public Class Form1
                 Next
             Next
         ElseIf Clipboard.ContainsText(TextDataFormat.Text) Then
-            Dim strClipboardData As String = Nothing
-            strClipboardData = Clipboard.GetText(TextDataFormat.Text)
+            Dim strClipboardData As String = Clipboard.GetText(TextDataFormat.Text)
             ' Pieces can keep a stray line feed or come out empty. Trim and the blank check drop
             ' these, so only real names reach the grid.
-            Dim CB() As String = strClipboardData.Split(ControlChars.CrLf)
-            For Each strRow As String In CB
+            Dim strClipboardLines() As String = strClipboardData.Split(ControlChars.CrLf)
+            For Each strRow As String In strClipboardLines
                 If strRow.Trim <> "" Then AddToDGV(strRow.Trim)
             Next
         Else
@@ -145,11 +144,10 @@ Partial Public Class Form1
                 'Value(s) it copied from localized version of Excel2003
                 If dtTable.Rows.Count = 0 Then
                     If Clipboard.ContainsText(TextDataFormat.Text) Then
-                        Dim strClipboardData As String = Nothing
-                        strClipboardData = Clipboard.GetText(TextDataFormat.Text)
-                        Dim CB() As String = strClipboardData.Split(ControlChars.CrLf)
+                        Dim strClipboardData As String = Clipboard.GetText(TextDataFormat.Text)
+                        Dim strClipboardLines() As String = strClipboardData.Split(ControlChars.CrLf)
                         dtTable.Columns.Add("1")
-                        For Each strRow As String In CB
+                        For Each strRow As String In strClipboardLines
                             If strRow.Trim <> "" Then
                                 dtTable.Rows.Add(strRow.Trim)
                             End If
