@@ -8,7 +8,7 @@ Public NotInheritable Class SMI2000Easy
             Using rdb_dwg = New IO.BinaryReader(str_dwg)
 
                 Dim DwgVersion As String
-                Dim fisrt_pg_pos As Long
+                Dim first_pg_pos As Long
                 DwgVersion = New String(rdb_dwg.ReadChars(6))
                 ' Only AC1015 headers are handled; any other version returns before anything else
                 ' is read.
@@ -18,26 +18,26 @@ Public NotInheritable Class SMI2000Easy
                 ' The page position Int32 starts at byte offset 13, after the 6 version chars and
                 ' these 7 skipped bytes.
                 rdb_dwg.ReadBytes(7)
-                fisrt_pg_pos = rdb_dwg.ReadInt32
+                first_pg_pos = rdb_dwg.ReadInt32
                 rdb_dwg.ReadBytes(2)
                 rdb_dwg.ReadBytes(2)
                 Dim cnt_records As Integer = rdb_dwg.ReadInt32
 
-                Dim i As Integer, rec_type As Byte, rec_size As Int32, ind_pos As Int32
+                Dim i As Integer, rec_type As Byte, rec_address As Int32, rec_size As Int32
 
-                ' Records start at offset 25 and are 9 bytes each: a type byte, a size Int32 and a
-                ' position Int32.
+                ' Records start at offset 25 and are 9 bytes each: a type byte, an address Int32
+                ' and a size Int32.
                 For i = 0 To cnt_records - 1
                     rec_type = rdb_dwg.ReadByte
+                    rec_address = rdb_dwg.ReadInt32
                     rec_size = rdb_dwg.ReadInt32
-                    ind_pos = rdb_dwg.ReadInt32
 
                     Select Case rec_type
                         Case 0
                         Case 1
 
                         Case 2
-                            indBlockSpaceData = rec_size
+                            indBlockSpaceData = rec_address
                         Case 3
 
                         Case 4
@@ -51,26 +51,26 @@ Public NotInheritable Class SMI2000Easy
 
                 Next
 
-                str_dwg.Seek(fisrt_pg_pos, IO.SeekOrigin.Begin)
+                str_dwg.Seek(first_pg_pos, IO.SeekOrigin.Begin)
 
-                Dim ss As Byte()
-                ss = {87, 71, 80, 82, 79, 80, 83, 32, 67, 79, 79, 75, 73, 69}
+                Dim signature As Byte()
+                signature = {87, 71, 80, 82, 79, 80, 83, 32, 67, 79, 79, 75, 73, 69}
 
-                ' The bound is the size of the type-2 record, or the last place a whole signature
+                ' The bound is the address of the type-2 record, or the last place a whole signature
                 ' still fits in the file if that comes first. If there is none it stays 0, and the
                 ' loop never runs.
-                While str_dwg.Position < Math.Min(indBlockSpaceData, str_dwg.Length - ss.Length)
-                    Dim cur_p As Byte
-                    cur_p = rdb_dwg.ReadByte
+                While str_dwg.Position < Math.Min(indBlockSpaceData, str_dwg.Length - signature.Length)
+                    Dim cur_byte As Byte
+                    cur_byte = rdb_dwg.ReadByte
 
-                    If cur_p = 68 Then
-                        Dim ss1 As Byte()
-                        ss1 = rdb_dwg.ReadBytes(ss.Length)
-                        For i = 0 To ss.Length - 1
-                            If ss1(i) <> ss(i) Then
+                    If cur_byte = 68 Then
+                        Dim candidate As Byte()
+                        candidate = rdb_dwg.ReadBytes(signature.Length)
+                        For i = 0 To signature.Length - 1
+                            If candidate(i) <> signature(i) Then
                                 ' Step back by the signature length so the bytes just compared are
                                 ' rescanned. Only the leading 68 byte is consumed.
-                                str_dwg.Seek(0 - ss.Length, IO.SeekOrigin.Current)
+                                str_dwg.Seek(0 - signature.Length, IO.SeekOrigin.Current)
                                 Continue While
                             End If
                         Next
@@ -102,8 +102,8 @@ Public NotInheritable Class SMI2000Easy
                         Next
 
                         Dim vp_leftdwg_pt As Double, vp_rightdwg_pt As Double, vp_topdwg_pt As Double, _
-                            vp_botomdwg_pt As Double, vp_leftpaper_pt As Double, vp_rightpaper_pt As Double, _
-                            vp_toppaper_pt As Double, vp_botompaper_pt As Double
+                            vp_bottomdwg_pt As Double, vp_leftpaper_pt As Double, vp_rightpaper_pt As Double, _
+                            vp_toppaper_pt As Double, vp_bottompaper_pt As Double
 
                         ' Three code/double pairs; only the last double is kept.
                         For fcnt = 0 To 2
