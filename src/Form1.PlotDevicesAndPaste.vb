@@ -4,7 +4,7 @@ Imports Ionic.Zip
 Imports System.Threading.Thread
 Imports Growl.Connector
 Imports GrowlNotifications
-Imports zxing
+Imports ZXing
 
 
 Partial Public Class Form1

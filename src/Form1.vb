@@ -4,7 +4,7 @@ Imports System.Data.SqlClient
 Imports System.Data.OleDb
 Imports System.ComponentModel
 Imports System.Drawing.Printing
-Imports zxing
+Imports ZXing
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class Form1
