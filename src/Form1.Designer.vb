@@ -103,7 +103,7 @@ Partial Class Form1
         Me.cboPlotStamp = New System.Windows.Forms.ComboBox
         Me.grpeTransmit = New System.Windows.Forms.GroupBox
         Me.chkeTransmit = New System.Windows.Forms.CheckBox
-        Me.grpModalPaperOptions = New System.Windows.Forms.GroupBox
+        Me.grpModelPaperOptions = New System.Windows.Forms.GroupBox
         Me.Option25 = New System.Windows.Forms.RadioButton
         Me.Option24 = New System.Windows.Forms.RadioButton
         Me.Option23 = New System.Windows.Forms.RadioButton
@@ -300,7 +300,7 @@ Partial Class Form1
         Me.StatusStrip1.SuspendLayout()
         Me.grpPlotStamp.SuspendLayout()
         Me.grpeTransmit.SuspendLayout()
-        Me.grpModalPaperOptions.SuspendLayout()
+        Me.grpModelPaperOptions.SuspendLayout()
         Me.tabFilesSelection_BatchResults.SuspendLayout()
         Me.TabPage7.SuspendLayout()
         Me.TabPage8.SuspendLayout()
@@ -1427,21 +1427,21 @@ Partial Class Form1
         Me.chkeTransmit.Text = "On"
         Me.chkeTransmit.UseVisualStyleBackColor = True
         '
-        'grpModalPaperOptions
+        'grpModelPaperOptions
         '
-        Me.grpModalPaperOptions.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.grpModalPaperOptions.Controls.Add(Me.Option25)
-        Me.grpModalPaperOptions.Controls.Add(Me.Option24)
-        Me.grpModalPaperOptions.Controls.Add(Me.Option23)
-        Me.grpModalPaperOptions.Controls.Add(Me.Option22)
-        Me.grpModalPaperOptions.Controls.Add(Me.Option21)
-        Me.grpModalPaperOptions.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.grpModalPaperOptions.Location = New System.Drawing.Point(257, 543)
-        Me.grpModalPaperOptions.Name = "grpModalPaperOptions"
-        Me.grpModalPaperOptions.Size = New System.Drawing.Size(172, 126)
-        Me.grpModalPaperOptions.TabIndex = 34
-        Me.grpModalPaperOptions.TabStop = False
-        Me.grpModalPaperOptions.Text = "Model / Paper Space"
+        Me.grpModelPaperOptions.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.grpModelPaperOptions.Controls.Add(Me.Option25)
+        Me.grpModelPaperOptions.Controls.Add(Me.Option24)
+        Me.grpModelPaperOptions.Controls.Add(Me.Option23)
+        Me.grpModelPaperOptions.Controls.Add(Me.Option22)
+        Me.grpModelPaperOptions.Controls.Add(Me.Option21)
+        Me.grpModelPaperOptions.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.grpModelPaperOptions.Location = New System.Drawing.Point(257, 543)
+        Me.grpModelPaperOptions.Name = "grpModelPaperOptions"
+        Me.grpModelPaperOptions.Size = New System.Drawing.Size(172, 126)
+        Me.grpModelPaperOptions.TabIndex = 34
+        Me.grpModelPaperOptions.TabStop = False
+        Me.grpModelPaperOptions.Text = "Model / Paper Space"
         '
         'Option25
         '
@@ -3291,7 +3291,7 @@ Partial Class Form1
         Me.Controls.Add(Me.TableLayoutPanel2)
         Me.Controls.Add(Me.tabAction)
         Me.Controls.Add(Me.tabFilesSelection_BatchResults)
-        Me.Controls.Add(Me.grpModalPaperOptions)
+        Me.Controls.Add(Me.grpModelPaperOptions)
         Me.Controls.Add(Me.grpeTransmit)
         Me.Controls.Add(Me.StatusStrip1)
         Me.Controls.Add(Me.btnr)
@@ -3353,8 +3353,8 @@ Partial Class Form1
         Me.grpPlotStamp.ResumeLayout(False)
         Me.grpeTransmit.ResumeLayout(False)
         Me.grpeTransmit.PerformLayout()
-        Me.grpModalPaperOptions.ResumeLayout(False)
-        Me.grpModalPaperOptions.PerformLayout()
+        Me.grpModelPaperOptions.ResumeLayout(False)
+        Me.grpModelPaperOptions.PerformLayout()
         Me.tabFilesSelection_BatchResults.ResumeLayout(False)
         Me.TabPage7.ResumeLayout(False)
         Me.TabPage8.ResumeLayout(False)

@@ -165,10 +165,10 @@ Partial Public Class Form1
             m_cDGV_to_XLS = New clsDGV_to_XLS
             m_cMainFormSettings = New Base.clsMainFormSettings(Me)
             ' One style object is shared by both file grids, so changing it affects both.
-            Dim dgtCellStyle As DataGridViewCellStyle = New DataGridViewCellStyle
-            dgtCellStyle.SelectionBackColor = Color.SkyBlue
+            Dim dgvCellStyle As DataGridViewCellStyle = New DataGridViewCellStyle
+            dgvCellStyle.SelectionBackColor = Color.SkyBlue
             ' .NET fills a default cell style's missing font from the grid; Mono paints link cells without one.
-            dgtCellStyle.Font = Me.Font
+            dgvCellStyle.Font = Me.Font
 
 
             '=============================================
@@ -186,7 +186,7 @@ Partial Public Class Form1
             UserDGV_DragDrop.DataGridView1.AutoGenerateColumns = False
             lnkColDragDrop.Width = 780
 
-            UserDGV_DragDrop.DataGridView1.DefaultCellStyle = dgtCellStyle
+            UserDGV_DragDrop.DataGridView1.DefaultCellStyle = dgvCellStyle
             UserDGV_DragDrop.DataGridView1.AllowDrop = True
             UserDGV_DragDrop.DataGridView1.AllowUserToAddRows = False
             UserDGV_DragDrop.DataGridView1.SelectionMode = DataGridViewSelectionMode.FullRowSelect
@@ -206,7 +206,7 @@ Partial Public Class Form1
             ' No rows are typed into Batch Results (under Mono the new-row line also hides the last result).
             Me.UserDGV1_BatchResults.DataGridView1.AllowUserToAddRows = False
 
-            Me.UserDGV1_SearchFolders.DataGridView1.DefaultCellStyle = dgtCellStyle
+            Me.UserDGV1_SearchFolders.DataGridView1.DefaultCellStyle = dgvCellStyle
             Me.UserDGV1_SearchFolders.DataGridView1.SelectionMode = DataGridViewSelectionMode.FullRowSelect
             lnkColSearchFolders.Width = 780
 

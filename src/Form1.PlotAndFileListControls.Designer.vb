@@ -79,5 +79,5 @@ Partial Class Form1
     Friend WithEvents cboPlotStamp As System.Windows.Forms.ComboBox
     Friend WithEvents grpeTransmit As System.Windows.Forms.GroupBox
     Friend WithEvents chkeTransmit As System.Windows.Forms.CheckBox
-    Friend WithEvents grpModalPaperOptions As System.Windows.Forms.GroupBox
+    Friend WithEvents grpModelPaperOptions As System.Windows.Forms.GroupBox
 End Class

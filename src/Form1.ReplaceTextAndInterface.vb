@@ -227,7 +227,7 @@ Partial Public Class Form1
             Case "Plot / Export"
                 Me.grpPlotArea.Enabled = True
                 Me.grpDrawing_Orientation.Enabled = True
-                Me.grpModalPaperOptions.Enabled = True
+                Me.grpModelPaperOptions.Enabled = True
                 Me.grpNumberCopies.Enabled = True
                 Me.grpeTransmit.Enabled = True
                 Me.grpPlotStamp.Enabled = True
@@ -273,7 +273,7 @@ Partial Public Class Form1
     "Make sure your files are backed up."
                 Me.grpPlotArea.Enabled = False
                 Me.grpDrawing_Orientation.Enabled = False
-                Me.grpModalPaperOptions.Enabled = False
+                Me.grpModelPaperOptions.Enabled = False
                 Me.grpNumberCopies.Enabled = False
                 Me.grpeTransmit.Enabled = False
                 Me.grpPlotStamp.Enabled = False
@@ -282,7 +282,7 @@ Partial Public Class Form1
             Case Else
                 Me.grpPlotArea.Enabled = False
                 Me.grpDrawing_Orientation.Enabled = False
-                Me.grpModalPaperOptions.Enabled = False
+                Me.grpModelPaperOptions.Enabled = False
                 Me.grpNumberCopies.Enabled = False
                 Me.grpeTransmit.Enabled = False
                 Me.grpPlotStamp.Enabled = False

@@ -471,7 +471,7 @@ Partial Public Class Form1
             m_cBatch.sPaperName = drs(0).Item("MediaName").ToString
         End If
 
-        m_cBatch.m_cntrPrintSheetOptions = grpModalPaperOptions.Controls
+        m_cBatch.m_cntrPrintSheetOptions = grpModelPaperOptions.Controls
 
         ToolStripStatusLabel1.Text = "Please wait. Processing..."
         ToolStripStatusLabel1.ForeColor = System.Drawing.Color.White
